@@ -24,57 +24,57 @@ Public Class frmConnect
 
         Dim dictEvents As New SortedList(Of String, String)
 
-        G.mf.Log("Attempting to connect to: " & txtIpAddr.Text.Trim)
+        GlobalState.MainWindow.Log("Attempting to connect to: " & txtIpAddr.Text.Trim)
         lblConnected.Text = "Connecting"
         ' Repaints the label before the connection call blocks the UI thread.
         Me.Refresh()
 
-        hs = G.mf.OpenHsConnection(txtIpAddr.Text.Trim)
+        hs = GlobalState.MainWindow.OpenHsConnection(txtIpAddr.Text.Trim)
 
         If IsNothing(hs) Then
             MsgBox("Could not connect to HS3" & vbNewLine & vbNewLine & "Restart galteRel", MsgBoxStyle.OkOnly, "galteRel")
-            G.mf.Log("hs Nothing, connection failed.  Terminating")
+            GlobalState.MainWindow.Log("hs Nothing, connection failed.  Terminating")
 
             Me.Hide()
             Exit Sub
         End If
 
         hs.WriteLog("galteRel", "Connected successfully")
-        hs.WriteLog("galteRel", "Debug file located at: " & G.DebugFile)
-        G.mf.Log("HS3 connection successful")
+        hs.WriteLog("galteRel", "Debug file located at: " & GlobalState.DebugFile)
+        GlobalState.MainWindow.Log("HS3 connection successful")
 
-        G.mf.Log("HS version: " & hs.Version())
-        G.HsConnected = True
+        GlobalState.MainWindow.Log("HS version: " & hs.Version())
+        GlobalState.HsConnected = True
 
         lblConnected.Text = ""
 
         lblConnected.Text = "Retrieving HS3 Devices"
-        G.mf.Log("Retrieving HS3 Devices")
-        G.colDevices.Clear()
+        GlobalState.MainWindow.Log("Retrieving HS3 Devices")
+        GlobalState.colDevices.Clear()
 
         Try
 
             X = "Getting Enumerator"
-            G.mf.Log(X)
+            GlobalState.MainWindow.Log(X)
             en = hs.GetDeviceEnumerator
 
             If IsNothing(en) Then
-                G.mf.Log("hs.GetDeviceEnumberator failed, terminating")
+                GlobalState.MainWindow.Log("hs.GetDeviceEnumberator failed, terminating")
                 hs.WriteLog("galteRel", "Could not obtain Device Enumerator")
                 MsgBox("Could not obtain Device Enumerator", MsgBoxStyle.OkOnly, "galteRel")
                 End
             End If
 
             X = "GetDeviceEnumerator Successful"
-            G.mf.Log(X)
+            GlobalState.MainWindow.Log(X)
 
             Do
                 X = "Going to do EN.GetNext"
-                G.mf.Log(X)
+                GlobalState.MainWindow.Log(X)
 
                 dv = en.GetNext
                 If IsNothing(dv) Then
-                    G.mf.Log("Failed to retrieve Device from HS3, continuing")
+                    GlobalState.MainWindow.Log("Failed to retrieve Device from HS3, continuing")
                     ' In a Do...Loop Until, Continue Do still tests en.Finished, so a Nothing
                     ' device ends the loop when the enumerator is finished and otherwise moves to
                     ' the next one.
@@ -82,7 +82,7 @@ Public Class frmConnect
                 End If
 
                 X = "Good EN.GetNext"
-                G.mf.Log(X)
+                GlobalState.MainWindow.Log(X)
                 lblConnected.Text = dv.Name(Nothing)
                 lblConnected.Refresh()
 
@@ -92,26 +92,26 @@ Public Class frmConnect
                 ReDim ary(7)
 
                 X = "Ready to build full Device Name"
-                G.mf.Log(X)
+                GlobalState.MainWindow.Log(X)
 
-                G.mf.Log("Processing Device with Address:" & dv.Address(Nothing))
+                GlobalState.MainWindow.Log("Processing Device with Address:" & dv.Address(Nothing))
                 ' Example: "Upstairs", "Bedroom", "Lamp" gives "Upstairs Bedroom Lamp"; Trim only
                 ' strips outer spaces, so an empty Location leaves "Upstairs  Lamp" with two
                 ' spaces.
                 dvName = (dv.Location2(Nothing) & " " & dv.Location(Nothing) & " " & dv.Name(Nothing)).Trim
                 X = "Full Device Name:" & dvName
-                G.mf.Log(X)
+                GlobalState.MainWindow.Log(X)
 
-                If IsNothing(G.colDevices.Keys) Then
-                    G.mf.Log("For some reason, colDevices.Keys is nothing")
+                If IsNothing(GlobalState.colDevices.Keys) Then
+                    GlobalState.MainWindow.Log("For some reason, colDevices.Keys is nothing")
                 End If
 
                 ' The first device seen with a name is kept and later ones are logged and skipped,
                 ' so each name is a single key.
-                If G.colDevices.Keys.Contains(dvName) Then
+                If GlobalState.colDevices.Keys.Contains(dvName) Then
                     ' Duplicate name, skip it, HomeSeer has this, too.
                     hs.WriteLog("galteRel", "Duplicate Device Name Ignored: " & dvName)
-                    G.mf.Log("**********************Duplicate Device Name found and ignored: " & dvName & "**************")
+                    GlobalState.MainWindow.Log("**********************Duplicate Device Name found and ignored: " & dvName & "**************")
                     Continue Do
                 End If
 
@@ -124,13 +124,13 @@ Public Class frmConnect
                 ary(6) = dv.Interface(Nothing)
                 ary(7) = dv.Device_Type_String(Nothing)
 
-                G.colDevices.Add(dvName, ary)
-                G.mf.Log("Retrieved Device: " & dvName)
+                GlobalState.colDevices.Add(dvName, ary)
+                GlobalState.MainWindow.Log("Retrieved Device: " & dvName)
 
             Loop Until en.Finished
 
         Catch ex As Exception
-            G.mf.Log("Exception retrieving Devices: " & ex.Message)
+            GlobalState.MainWindow.Log("Exception retrieving Devices: " & ex.Message)
             hs.WriteLog("galteRel", "Exception retrieving Devices: " & ex.Message)
             MsgBox("Error retrieving Devices from HS3: " & ex.Message, MsgBoxStyle.OkOnly, "galteRel")
             End
@@ -139,53 +139,53 @@ Public Class frmConnect
 
         lblConnected.Text = ""
 
-        G.mf.cboLocation2.Items.Clear()
-        For Each kvp As KeyValuePair(Of String, String()) In G.colDevices
-            If G.mf.cboLocation2.Items.Contains(kvp.Value(1)) Then
+        GlobalState.MainWindow.cboLocation2.Items.Clear()
+        For Each kvp As KeyValuePair(Of Integer, String()) In GlobalState.colDevices
+            If GlobalState.MainWindow.cboLocation2.Items.Contains(kvp.Value(1)) Then
             Else
-                G.mf.cboLocation2.Items.Add(kvp.Value(1))
+                GlobalState.MainWindow.cboLocation2.Items.Add(kvp.Value(1))
 
             End If
         Next
 
         ' With no devices the list is empty and this assignment throws.
-        G.mf.cboLocation2.SelectedIndex = 0
-        G.mf.Log("Location2 Dropdown list populated")
+        GlobalState.MainWindow.cboLocation2.SelectedIndex = 0
+        GlobalState.MainWindow.Log("Location2 Dropdown list populated")
 
-        G.HsEvents = hs.Event_Info_All
+        GlobalState.HsEvents = hs.Event_Info_All
 
-        G.mf.Log("Events Retrieved from HS3: " & G.HsEvents.Count.ToString)
+        GlobalState.MainWindow.Log("Events Retrieved from HS3: " & GlobalState.HsEvents.Count.ToString)
         dictEvents.Clear()
 
-        For Each evt As HomeSeerAPI.strEventData In G.HsEvents
+        For Each evt As HomeSeerAPI.strEventData In GlobalState.HsEvents
             ' SortedList orders the keys so the event list shows alphabetically; the values are
             ' unused, and Add throws if two events share group and name.
             dictEvents.Add(evt.GroupName & " " & evt.Event_Name, "")
         Next
 
-        G.mf.cboEvents.Items.Clear()
+        GlobalState.MainWindow.cboEvents.Items.Clear()
         For Each dName As String In dictEvents.Keys
-            G.mf.cboEvents.Items.Add(dName)
+            GlobalState.MainWindow.cboEvents.Items.Add(dName)
         Next
 
         Try
             ' FindStringExact returns -1 when the saved event is absent, which leaves no event
             ' selected.
-            G.mf.cboEvents.SelectedIndex = G.mf.cboEvents.FindStringExact(My.Settings.SelectedEvent)
+            GlobalState.MainWindow.cboEvents.SelectedIndex = GlobalState.MainWindow.cboEvents.FindStringExact(My.Settings.SelectedEvent)
         Catch ex As Exception
             MsgBox(ex.Message)
 
         End Try
 
 
-        G.mf.cboEvents.Refresh()
+        GlobalState.MainWindow.cboEvents.Refresh()
 
         ' An unset key returns the "" default and leaves the label blank.
         keyName = hs.GetINISetting("Settings", "gLocLabel2", "", "")
-        G.mf.lblLocation2.Text = keyName
+        GlobalState.MainWindow.lblLocation2.Text = keyName
 
         keyName = hs.GetINISetting("Settings", "gLocLabel", "", "")
-        G.mf.lblLocation.Text = keyName
+        GlobalState.MainWindow.lblLocation.Text = keyName
 
         Me.Close()
 

@@ -450,7 +450,7 @@ Partial Public Class frmMain
         My.Settings.Save()
         ScrollToCurrentDevice()
         ' Sorting is done by the DataView, not the grid, so no sort arrow is shown on the header.
-        Me.grdDevices.Columns(e.ColumnIndex).HeaderCell.SortGlyphDirection = SortOrder.None
+        Me.grdDevices.Columns(e.ColumnIndex).HeaderCell.SortGlyphDirection = System.Windows.Forms.SortOrder.None
     End Sub
     
     
