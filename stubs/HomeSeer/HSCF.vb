@@ -33,13 +33,14 @@ Namespace HSCF.Communication.Scs.Communication
     Public Module ScsWire
 
         Public Sub Send(stream As Stream, message As ScsMessage)
+            ' Length and body go out in one write, so that the small length is not held back.
             Dim buffer As New MemoryStream()
+            buffer.Write(BitConverter.GetBytes(0), 0, 4)
             Dim formatter As New BinaryFormatter()
             formatter.Serialize(buffer, message)
-            Dim body As Byte() = buffer.ToArray()
-            stream.Write(BitConverter.GetBytes(body.Length), 0, 4)
-            stream.Write(body, 0, body.Length)
-            stream.Flush()
+            Dim data As Byte() = buffer.ToArray()
+            BitConverter.GetBytes(data.Length - 4).CopyTo(data, 0)
+            stream.Write(data, 0, data.Length)
         End Sub
 
         ''' <summary>Nothing when the other side has closed the connection.</summary>

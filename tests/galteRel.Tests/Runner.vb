@@ -1,0 +1,13 @@
+' Runs these tests through xunit's console runner (its path in XUNIT_CONSOLE) inside this
+' process, so that the process's command line, which galteRel's start reads for a device
+' reference, holds no arguments of the runner.
+
+Module Runner
+
+    Function Main(args As String()) As Integer
+        Dim runner As Reflection.Assembly = Reflection.Assembly.LoadFrom(Environment.GetEnvironmentVariable("XUNIT_CONSOLE"))
+        Dim runnerArgs As String() = {Reflection.Assembly.GetExecutingAssembly().Location, "-noappdomain", "-parallel", "none"}
+        Return CInt(runner.EntryPoint.Invoke(Nothing, {runnerArgs.Concat(args).ToArray()}))
+    End Function
+
+End Module
