@@ -728,7 +728,7 @@ Partial Public Class frmMain
         ' Colour 1 is black for labels and colour 2 is a blue (30,144,255) for values. Font 0 is a
         ' proportional font and font 1 is Courier New.
         sb.Append("{\colortbl;\red0\green0\blue0;\red30\green144\blue255;}")
-        sb.Append("{\fonttbl{\f0\fnil\fcharset0 Microsoft Sans Serif;\f1\fnil\fcharset0 Courier New;}}")
+        sb.Append("{\fonttbl{\f0\fnil\fcharset0 Microsoft Sans Serif;}{\f1\fnil\fcharset0 Courier New;}}")
         sb.Append("\f0\fs20")
         sb.Append("\cf1 Name:")
         sb.Append("\cf2" & devname)

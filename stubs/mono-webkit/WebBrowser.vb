@@ -1,9 +1,10 @@
 ' Stand-in for a browser engine (a renderer, which is not rebuilt) that Mono's WebBrowser loads
 ' when MONO_BROWSER_ENGINE=webkit. It draws nothing. Navigation.Go reads the page of a local
 ' file and raises LoadFinished; the document then gives an element for each id in that page,
-' and an element keeps the InnerHTML set on it. Every other call does nothing and answers the
-' default of its type. One proxy class plays the browser, its navigation, the document and
-' the elements, so that the many members of Mono.WebBrowser's interfaces need no code each.
+' and an element keeps the InnerHTML set on it; Reload reads the page again. Every other call
+' does nothing and answers the default of its type. One proxy class plays the browser, its
+' navigation, the document and the elements, so that the many members of Mono.WebBrowser's
+' interfaces need no code each.
 
 Imports System.IO
 Imports System.Runtime.Remoting
@@ -38,6 +39,7 @@ Namespace Mono.WebKit
         Private Document As EnginePart
         Private Browser As EnginePart
         Private LoadFinished As [Delegate]
+        Private Url As String
         Private ReadOnly Elements As New Dictionary(Of String, EnginePart)
         Private InnerHtml As String = ""
 
@@ -74,6 +76,8 @@ Namespace Mono.WebKit
                     LoadFinished = [Delegate].Remove(LoadFinished, CType(request.Args(0), [Delegate]))
                 Case "Go"
                     If TypeOf request.Args(0) Is String Then Browser.Load(CStr(request.Args(0)))
+                Case "Reload"
+                    If Browser.Url IsNot Nothing Then Browser.Load(Browser.Url)
                 Case "GetElementById"
                     Dim element As EnginePart = Nothing
                     If Elements.TryGetValue(CStr(request.Args(0)), element) Then Return element.GetTransparentProxy()
@@ -92,6 +96,7 @@ Namespace Mono.WebKit
         Private Sub Load(url As String)
             Dim file As String = If(url.StartsWith("file:", StringComparison.OrdinalIgnoreCase), New Uri(url).LocalPath, url)
             If Not IO.File.Exists(file) Then Exit Sub
+            Me.Url = url
             Document = New EnginePart(GetType(IDocument))
             For Each id As Match In Regex.Matches(IO.File.ReadAllText(file), "\bid\s*=\s*['""]([^'""]+)['""]", RegexOptions.IgnoreCase)
                 Document.Elements(id.Groups(1).Value) = New EnginePart(GetType(IElement))

@@ -54,7 +54,9 @@ Friend Module Harness
     ''' </summary>
     Friend Function StartApp(Optional prepare As Action(Of Global.galteRel.My.MySettings) = Nothing, Optional keepSettings As Boolean = False) As frmMain
         Dim settings As Global.galteRel.My.MySettings = Global.galteRel.My.MySettings.Default
-        If Not keepSettings Then
+        If keepSettings Then
+            settings.Reload()
+        Else
             For Each setting As Configuration.SettingsProperty In settings.Properties
                 settings(setting.Name) = Convert.ChangeType(setting.DefaultValue, setting.PropertyType)
             Next
@@ -62,7 +64,7 @@ Friend Module Harness
         prepare?.Invoke(settings)
         settings.Save()
         StopApp()
-        Server = HsServer.HsApplication.Start(Path.Combine(Root, "stubs", "HsServer", "house.xml"))
+        StartServer()
         Messages.Clear()
         OnUi(Sub()
                  GlobalState.ProgramStartingUp = True
@@ -84,7 +86,12 @@ Friend Module Harness
                  GlobalState.DebugWriter?.Close()
              End Sub)
         Form = Nothing
-        Server.Stop()
+    End Sub
+
+    ''' <summary>Starts the stand-in HS3 server afresh on the sample house.</summary>
+    Friend Sub StartServer()
+        Server?.Stop()
+        Server = HsServer.HsApplication.Start(Path.Combine(Root, "stubs", "HsServer", "house.xml"))
     End Sub
 
     ''' <summary>Waits for a condition read on the UI thread, answering message boxes.</summary>
@@ -116,16 +123,29 @@ Friend Module Harness
         Dim done As IAsyncResult = Ui().BeginInvoke(opener)
         Dim dialog As T = Nothing
         WaitFor(Function()
-                    dialog = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
+                    dialog = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible AndAlso f IsNot Form)
                     Return dialog IsNot Nothing
                 End Function)
         OnUi(Sub() answer(dialog))
         Ui().EndInvoke(done)
     End Sub
 
+    ''' <summary>Runs a step that shows a message box, and gives the box's text.</summary>
+    Friend Function MessageOf(action As Action) As String
+        Messages.Clear()
+        Dim done As IAsyncResult = Ui().BeginInvoke(action)
+        WaitFor(Function() Messages.Count > 0)
+        Ui().EndInvoke(done)
+        Return Messages(0)
+    End Function
+
     ''' <summary>Raises a control's event the way a user's action does, through its On... method.</summary>
     Friend Sub Raise(target As Control, method As String, e As EventArgs)
-        OnUi(Sub() target.GetType().GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public, Nothing, {e.GetType()}, Nothing).Invoke(target, {e}))
+        OnUi(Sub() RaiseNow(target, method, e))
+    End Sub
+
+    Friend Sub RaiseNow(target As Control, method As String, e As EventArgs)
+        target.GetType().GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public, Nothing, {e.GetType()}, Nothing).Invoke(target, {e})
     End Sub
 
     Friend Sub Click(target As Control)
