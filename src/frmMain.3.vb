@@ -593,7 +593,7 @@ Partial Public Class frmMain
         Dim FullName As String
 
         FullName = lblFullName.Text.Trim
-        ClipName = "@@.GetDeviceRefByName(" & Chr(34) & FullName & Chr(34) & "))"
+        ClipName = "@@.GetDeviceRefByName(" & Chr(34) & FullName & Chr(34) & ")"
         ' The ref form is the bare number with no "@@", so the replace in UpdateClipboard leaves
         ' it as it is.
         ClipDevRef = hs.GetDeviceRefByName(FullName).ToString
