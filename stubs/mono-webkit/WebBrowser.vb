@@ -17,6 +17,10 @@ Imports Mono.WebBrowser.DOM
 
 Namespace Mono.WebKit
 
+    ''' <summary>
+    ''' The type that Mono creates; its attribute hands back a proxy of IWebBrowser in its place
+    ''' (a Visual Basic class can't implement IWebBrowser: some of its events return a value).
+    ''' </summary>
     <EnginePart>
     Public Class WebBrowser
         Inherits ContextBoundObject
@@ -27,13 +31,12 @@ Namespace Mono.WebKit
         Inherits ProxyAttribute
 
         Public Overrides Function CreateInstance(serverType As Type) As MarshalByRefObject
-            Return CType(New EnginePart(serverType).GetTransparentProxy(), MarshalByRefObject)
+            Return CType(New EnginePart(GetType(IWebBrowser)).GetTransparentProxy(), MarshalByRefObject)
         End Function
     End Class
 
     Friend Class EnginePart
         Inherits RealProxy
-        Implements IRemotingTypeInfo
 
         Private Navigation As EnginePart
         Private Document As EnginePart
@@ -46,12 +49,6 @@ Namespace Mono.WebKit
         Public Sub New(partType As Type)
             MyBase.New(partType)
         End Sub
-
-        Public Property TypeName As String Implements IRemotingTypeInfo.TypeName
-
-        Public Function CanCastTo(fromType As Type, o As Object) As Boolean Implements IRemotingTypeInfo.CanCastTo
-            Return True
-        End Function
 
         Public Overrides Function Invoke(msg As IMessage) As IMessage
             If TypeOf msg Is IConstructionCallMessage Then

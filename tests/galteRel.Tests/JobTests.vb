@@ -238,6 +238,7 @@ Public Class JobTests
             Assert.False(running.HasExited)
             CloseWindow()
             Assert.True(running.WaitForExit(20000))
+            Assert.Equal(0, running.ExitCode)
             output.Append(running.StandardOutput.ReadToEnd())
             Assert.Contains("galteRel Shutting Down", output.ToString())
             Assert.Contains("Disconnecting from HS3", output.ToString())
