@@ -56,8 +56,9 @@ Public Class JobTests
                  f.cboLocation2.SelectedItem = "Downstairs"
                  f.cboLocation1.SelectedItem = "Hall"
                  f.cboDevType.SelectedItem = "Thermostat"
-                 f.txtSearch.Text = "Temp"
              End Sub)
+        Assert.Equal({"Thermostat", "Temperature", "Setpoint"}, GridColumn(f.grdDevices, 2))
+        OnUi(Sub() f.txtSearch.Text = "Temp")
         Assert.Equal({"Temperature"}, GridColumn(f.grdDevices, 2))
         f = StartApp(keepSettings:=True)
         Assert.Equal({"Temperature"}, GridColumn(f.grdDevices, 2))
