@@ -6,7 +6,6 @@
 ' navigation, the document and the elements, so that the many members of Mono.WebBrowser's
 ' interfaces need no code each.
 
-Imports System.IO
 Imports System.Runtime.Remoting
 Imports System.Runtime.Remoting.Activation
 Imports System.Runtime.Remoting.Messaging
