@@ -254,7 +254,7 @@ Namespace HSCF.Communication.ScsServices.Service
                     Do
                         Dim request As ScsMessage = Receive(stream)
                         If request Is Nothing Then Exit Do
-                        Dim answer As New ScsMessage With {.MethodName = request.MethodName}
+                        Dim answer As New ScsMessage
                         Try
                             SyncLock Service
                                 answer.ReturnValue = ServiceType.GetMethod(request.MethodName).Invoke(Service, request.Arguments)

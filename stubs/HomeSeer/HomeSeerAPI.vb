@@ -112,7 +112,6 @@ Namespace HomeSeerAPI
         End Class
 
         Public Enum CAPIControlResponse
-            Indeterminate = 0
             All_Success = 1
             All_Failed = 2
         End Enum

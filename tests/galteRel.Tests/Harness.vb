@@ -105,18 +105,14 @@ Friend Module Harness
     End Sub
 
     ''' <summary>Closes an open message box, keeping its text in Messages.</summary>
-    Friend Function AnswerMessageBox() As Boolean
-        Return FromUi(Function()
-                          For Each box As Form In Application.OpenForms
-                              If box.GetType().Name = "MessageBoxForm" Then
-                                  Messages.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box)))
-                                  box.Close()
-                                  Return True
-                              End If
-                          Next
-                          Return False
-                      End Function)
-    End Function
+    Friend Sub AnswerMessageBox()
+        OnUi(Sub()
+                 Dim box As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm")
+                 If box Is Nothing Then Exit Sub
+                 Messages.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box)))
+                 box.Close()
+             End Sub)
+    End Sub
 
     ''' <summary>Runs a step that opens a modal window, then answers that window.</summary>
     Friend Sub WithDialog(Of T As Form)(opener As Action, answer As Action(Of T))
