@@ -11,8 +11,8 @@ Public Class frmSelectValue
     End Sub
 
     Private Sub btnOkay_Click(sender As System.Object, e As System.EventArgs) Handles btnOkay.Click
-        ' Hidden rather than closed, so the chosen value stays readable.
-        Me.Hide()
+        ' Ends ShowDialog, which only hides the form, so the chosen value stays readable.
+        Me.DialogResult = DialogResult.OK
     End Sub
 
 End Class

@@ -139,6 +139,8 @@ Public Class JobTests
                                       End Sub)
         Assert.Equal(50, Server.DeviceValueEx(101))
         Assert.Equal("Dim 50%", FromUi(Function() f.txtTopStatus.Text))
+        ClickAt(FromUi(Function() f.tabctrlDeviceInfo.PointToScreen(Point.Add(f.tabctrlDeviceInfo.GetTabRect(3).Location, New Size(5, 5)))))
+        WaitFor(Function() f.tabctrlDeviceInfo.SelectedTab Is f.TabPairs)
     End Sub
 
     <Fact>

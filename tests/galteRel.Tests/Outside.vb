@@ -1,5 +1,5 @@
-' What stands outside galteRel in the tests: a window manager's close box, and the web that
-' serves the version list.
+' What stands outside galteRel in the tests: a window manager's close box, a user's mouse, and
+' the web that serves the version list.
 
 Imports System.Net
 Imports System.Net.Sockets
@@ -47,6 +47,11 @@ Friend Module WindowManager
             .MessageType = XInternAtom(display, "WM_PROTOCOLS", False), .Data0 = XInternAtom(display, "WM_DELETE_WINDOW", False)}
         XSendEvent(display, window, False, IntPtr.Zero, message)
         XCloseDisplay(display)
+    End Sub
+
+    ''' <summary>Clicks the left mouse button at a point of the screen, as a user does.</summary>
+    Friend Sub ClickAt(point As Point)
+        Process.Start("xdotool", "mousemove --sync " & point.X & " " & point.Y & " click 1").WaitForExit()
     End Sub
 
 End Module
