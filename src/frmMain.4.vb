@@ -361,7 +361,12 @@ Partial Public Class frmMain
     Private Sub btnNewVersion_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNewVersion.Click
         ' Element 1 of the GetCurrentVersion result is handed to Process.Start.
         Dim s As String = GetCurrentVersion("galteRel")(1)
-        Process.Start(s)
+        Try
+            Process.Start(s)
+        Catch ex As System.ComponentModel.Win32Exception
+            ' Mono does not hand a web address to the desktop's opener; xdg-open does.
+            Process.Start("xdg-open", s)
+        End Try
     End Sub
 
     Private Sub picCAPIValue_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picCAPIValue.Click

@@ -198,19 +198,23 @@ Public Class JobTests
     Public Sub NewVersion_ButtonNamesItAndOpensTheDownloadAddress()
         Dim folder As String = Path.Combine(Path.GetTempPath(), "galteRelDownload" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
-        Dim download As String = Path.Combine(folder, "download.sh")
-        File.WriteAllText(download, "#!/bin/sh" & vbLf & "touch " & folder & "/opened" & vbLf)
-        Process.Start("chmod", "+x " & download).WaitForExit()
+        Dim opener As String = Path.Combine(folder, "xdg-open")
+        File.WriteAllText(opener, "#!/bin/sh" & vbLf & "echo ""$1"" > " & folder & "/opened" & vbLf)
+        Process.Start("chmod", "+x " & opener).WaitForExit()
         Dim previous As Net.IWebProxy = Net.WebRequest.DefaultWebProxy
+        Dim previousPath As String = Environment.GetEnvironmentVariable("PATH")
+        Dim download As String = "http://updates.example/downloads/galteRel-2.5.zip"
         Using versions As New VersionListServer("<Products><galteRel><CurrentVersion>2.5</CurrentVersion><URL>" & download & "</URL></galteRel></Products>")
             Net.WebRequest.DefaultWebProxy = New Net.WebProxy("127.0.0.1", versions.Port) With {.BypassProxyOnLocal = True}
+            Environment.SetEnvironmentVariable("PATH", folder & ":" & previousPath)
             Try
                 Dim f As frmMain = StartApp()
                 Assert.Equal({"Version 2.5 is Available", "True"}, FromUi(Function() {f.btnNewVersion.Text, f.btnNewVersion.Visible.ToString}))
                 OnUi(Sub() f.btnNewVersion.PerformClick())
-                WaitFor(Function() File.Exists(Path.Combine(folder, "opened")))
+                WaitFor(Function() File.Exists(Path.Combine(folder, "opened")) AndAlso File.ReadAllText(Path.Combine(folder, "opened")) = download & vbLf)
             Finally
                 Net.WebRequest.DefaultWebProxy = previous
+                Environment.SetEnvironmentVariable("PATH", previousPath)
             End Try
         End Using
     End Sub
