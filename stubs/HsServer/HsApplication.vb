@@ -44,7 +44,9 @@ Public Class HsApplication
         app.Service.AddService(Of IHSApplication, HsApplication)(app)
         app.Service.Start()
         app.Web = New HttpListener
-        app.Web.Prefixes.Add("http://127.0.0.1:" & app.GetINISetting("Settings", "gWebSvrPort", "80", "") & "/")
+        For Each host As String In {"127.0.0.1", "localhost"}
+            app.Web.Prefixes.Add("http://" & host & ":" & app.GetINISetting("Settings", "gWebSvrPort", "80", "") & "/")
+        Next
         app.Web.Start()
         app.Web.BeginGetContext(AddressOf app.ServeWeb, Path.Combine(Path.GetDirectoryName(Path.GetFullPath(housePath)), "html"))
         Return app

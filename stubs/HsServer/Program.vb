@@ -1,6 +1,6 @@
 ' Stand-in for an HS3 server, started with the path of a house file (default: house.xml beside
 ' this program). It serves the house's devices and events on 127.0.0.1:10400 and its images on
-' 127.0.0.1 at the house's gWebSvrPort, until the process is stopped.
+' 127.0.0.1 (also as localhost) at the house's gWebSvrPort, until the process is stopped.
 
 Module Program
 
