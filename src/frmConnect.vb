@@ -159,8 +159,8 @@ Public Class frmConnect
 
         For Each evt As HomeSeerAPI.strEventData In GlobalState.HsEvents
             ' SortedList orders the keys so the event list shows alphabetically; the values are
-            ' unused, and Add throws if two events share group and name.
-            dictEvents.Add(evt.GroupName & " " & evt.Event_Name, "")
+            ' unused, and two events that share group and name are listed once.
+            dictEvents(evt.GroupName & " " & evt.Event_Name) = ""
         Next
 
         GlobalState.MainWindow.cboEvents.Items.Clear()

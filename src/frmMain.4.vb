@@ -590,7 +590,7 @@ Partial Public Class frmMain
             For Each ev As HomeSeerAPI.strEventData In GlobalState.HsEvents
                 ' Each event is keyed as "GroupName Event_Name". The SortedList puts these keys in
                 ' alphabetical order before they fill cboEvents.
-                sl.Add(ev.GroupName & " " & ev.Event_Name, "")
+                sl(ev.GroupName & " " & ev.Event_Name) = ""
             Next
             cboEvents.Items.Clear()
             For Each group As String In sl.Keys

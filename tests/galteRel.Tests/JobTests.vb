@@ -28,6 +28,7 @@ Public Class JobTests
         Assert.Equal({"ALL", "Dimmer", "Switch", "Thermostat", "Weather"}, Items(f.cboDevType))
         Assert.Equal({"Fan", "Lamp"}, GridColumn(f.grdDevices, 2))
         Assert.Equal({"Upstairs", "Upstairs Bedroom Fan", "Lights Evening"}, FromUi(Function() {f.cboLocation2.Text, f.lblFullName.Text, f.cboEvents.Text}))
+        Assert.Equal({"Lights All Off", "Lights Evening", "Security Lock Up"}, Items(f.cboEvents))
         Assert.Equal({"Downstairs Kitchen Light"}, Items(f.lstDuplicateNames))
         Assert.Equal({40, 30, 900, 700}, FromUi(Function() {f.Left, f.Top, f.Width, f.Height}))
     End Sub
