@@ -132,10 +132,11 @@ Partial Public Class frmMain
 #Region "Pic boxes"
     Private Sub picMisc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picMisc.Click
         Dim q As ListView.SelectedListViewItemCollection = lvMisc.SelectedItems
+        If q.Count = 0 Then Exit Sub
         Dim val As Integer = q(0).Index
         GlobalState.LastMiscFieldSelected = val
         ' The case number is the row index in lvMisc, so the row order of that list must match
-        ' these cases. q(0) needs a selected item.
+        ' these cases. With no row selected nothing is copied.
         Select Case val
             Case 0
                 Dim i As Integer = 512 'MISC_BIDirectional = &H200

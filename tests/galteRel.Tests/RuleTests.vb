@@ -50,6 +50,8 @@ Public Class RuleTests
         Dim f As frmMain = StartApp()
         ShowDevice(101)
         OnUi(Sub() f.tabctrlDeviceInfo.SelectedTab = f.TabMisc)
+        OnUi(Sub() f.lvMisc.SelectedItems.Clear())
+        Click(f.picMisc)
         Dim flags As String() = {"AUTO_VOICE_COMMAND", "CONTROL_POPUP", "HIDDEN", "INCLUDE_POWERFAIL", "MYHS_DEVICE_CHANGE_NOTIFY", "NO_GRAPHICS_DISPLAY",
             "NO_LOG", "NO_STATUS_DISPLAY", "NO_STATUS_TRIGGER", "SET_DOES_NOT_CHANGE_LAST_CHANGE", "SHOW_VALUES", "STATUS_ONLY", "VOICE_COMMAND_CONFIRM"}
         For row As Integer = 0 To flags.Length - 1
