@@ -148,8 +148,8 @@ Public Class frmConnect
             End If
         Next
 
-        ' With no devices the list is empty and this assignment throws.
-        GlobalState.MainWindow.cboLocation2.SelectedIndex = 0
+        ' With no devices the list is empty and nothing is selected.
+        If GlobalState.MainWindow.cboLocation2.Items.Count > 0 Then GlobalState.MainWindow.cboLocation2.SelectedIndex = 0
         GlobalState.MainWindow.Log("Location2 Dropdown list populated")
 
         GlobalState.HsEvents = hs.Event_Info_All

@@ -657,7 +657,7 @@ Partial Public Class frmMain
                 Log("Successfully retrieved APIVersion through the host Proxy: " & v.ToString)
             Catch ex As Exception
                 Log("Exception in OpenHsConnection: " & ex.Message)
-                If ex.Message.ToLower.Contains("timeout occurred.") Then
+                If ex.Message.ToLower.Contains("timeout occurred.") AndAlso tryCount < 5 Then
                     Log("   Exception is a timeout, so keep trying")
                     Continue For
                 End If

@@ -93,6 +93,7 @@ Partial Public Class frmMain
             ' tabs are left unfilled.
             ImageObject = CType(Image.FromStream(New System.IO.MemoryStream(client.DownloadData(Url))), Bitmap)
 
+            If picStatusImage.Image IsNot Nothing Then picStatusImage.Image.Dispose()
             picStatusImage.Image = ImageObject
             picStatusImage.Show()
             lblNoGraphic.Hide()
@@ -100,6 +101,7 @@ Partial Public Class frmMain
             picStatusImage.Hide()
             lblNoGraphic.Show()
         End If
+        client.Dispose()
 
         ' ============================================================== 
         ' List the VSPairs

@@ -737,7 +737,7 @@ Partial Public Class frmMain
         sb.Append("{\fonttbl{\f0\fnil\fcharset0 Microsoft Sans Serif;}{\f1\fnil\fcharset0 Courier New;}}")
         sb.Append("\f0\fs20")
         sb.Append("\cf1 Name:")
-        sb.Append("\cf2" & devname)
+        sb.Append("\cf2 " & devname)
 
         ' Hovering over the name columns 0 to 2 shows value, status and string. Any other column
         ' shows only the device string in the monospace font.
