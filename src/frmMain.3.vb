@@ -55,9 +55,8 @@ Partial Public Class frmMain
             Exit Sub
         End If
 
-        ' Location2, Location and Name joined with single spaces. The same string goes to
-        ' GetDeviceRefByName and DeviceStringByName below, and the copy handlers read it back from
-        ' lblFullName.
+        ' Location2, Location and Name joined with single spaces. The copy handlers read it back
+        ' from lblFullName.
         FullName = DC.Location2(hs) & " " & DC.Location(hs) & " " & DC.Name(hs)
 
         lblFullName.Text = FullName
@@ -144,26 +143,26 @@ Partial Public Class frmMain
         ' ============================================================== 
         ' DEVICE ADDRESS, CODE and String
         ' ============================================================== 
-        DeviceStatus = CType(hs.GetDeviceByRef(hs.GetDeviceRefByName(FullName)), Scheduler.Classes.DeviceClass).Address(hs)
+        DeviceStatus = DC.Address(hs)
         lblAddress.Text = DeviceStatus
         lblTopAddress.Text = DeviceStatus
 
-        DeviceStatus = CType(hs.GetDeviceByRef(hs.GetDeviceRefByName(FullName)), Scheduler.Classes.DeviceClass).Code(hs)
+        DeviceStatus = DC.Code(hs)
         lblCode.Text = DeviceStatus
         lblTopCode.Text = DeviceStatus
 
-        DeviceStatus = CType(hs.GetDeviceByRef(hs.GetDeviceRefByName(FullName)), Scheduler.Classes.DeviceClass).Location2(hs)
+        DeviceStatus = DC.Location2(hs)
         LabelLocation2.Text = DeviceStatus
 
-        DeviceStatus = CType(hs.GetDeviceByRef(hs.GetDeviceRefByName(FullName)), Scheduler.Classes.DeviceClass).Location(hs)
+        DeviceStatus = DC.Location(hs)
         LabelLocation.Text = DeviceStatus
 
 
-        DeviceStatus = CType(hs.GetDeviceByRef(hs.GetDeviceRefByName(FullName)), Scheduler.Classes.DeviceClass).Name(hs)
+        DeviceStatus = DC.Name(hs)
         LabelName.Text = DeviceStatus
 
 
-        DeviceStatus = hs.DeviceStringByName(FullName)
+        DeviceStatus = hs.DeviceString(DevReference)
 
         txtString.Text = DeviceStatus
         UpdateStringDisplay(DeviceStatus)
@@ -475,10 +474,10 @@ Partial Public Class frmMain
         Dim DevReference As Integer
 
         FullName = lblFullName.Text.Trim
-        DevReference = hs.GetDeviceRefByName(FullName)
+        DevReference = GlobalState.CurrentDevRef
         ' Each copy handler fills both forms so the radio buttons can switch between them without
         ' another click. The name form quotes FullName with Chr(34) and resolves it when the
-        ' script runs. The ref form bakes in the ref looked up at click time.
+        ' script runs. The ref form bakes in the ref of the device shown.
         ClipName = "@@.DeviceValueEx(@@.GetDeviceRefByName(" & Chr(34) & FullName & Chr(34) & "))"
         ClipDevRef = "@@.DeviceValueEx(" & DevReference.ToString() & ")"
         UpdateClipboard()
@@ -489,7 +488,7 @@ Partial Public Class frmMain
         Dim DevReference As Integer
 
         FullName = lblFullName.Text.Trim
-        DevReference = hs.GetDeviceRefByName(FullName)
+        DevReference = GlobalState.CurrentDevRef
         ClipName = "@@.DeviceVSP_GetStatus(@@.GetDeviceRefByName(" &
       Chr(34) & FullName & Chr(34) & "),@@.DeviceValue(@@.GetDeviceRefByName(" &
       Chr(34) & FullName & Chr(34) & ")),ePairStatusControl.Status)"
@@ -504,7 +503,7 @@ Partial Public Class frmMain
 
         FullName = lblFullName.Text.Trim
         ' DevReference is a String here, so the ToString below returns it unchanged.
-        DevReference = CStr(hs.GetDeviceRefByName(FullName))
+        DevReference = CStr(GlobalState.CurrentDevRef)
         ClipName = "(CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & FullName & Chr(34) & ")),Scheduler.Classes.DeviceClass).Address(@@))"
         ClipDevRef = "(CType(@@.GetDeviceByRef(" & DevReference.ToString() & "),Scheduler.Classes.DeviceClass).Address(@@))"
         UpdateClipboard()
@@ -515,7 +514,7 @@ Partial Public Class frmMain
         Dim DevReference As Integer
 
         FullName = lblFullName.Text.Trim
-        DevReference = hs.GetDeviceRefByName(FullName)
+        DevReference = GlobalState.CurrentDevRef
         ClipName = "(CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & FullName & Chr(34) & ")),Scheduler.Classes.DeviceClass).Code(@@))"
         ClipDevRef = "(CType(@@.GetDeviceByRef(" & DevReference.ToString() & "),Scheduler.Classes.DeviceClass).Code(@@))"
         UpdateClipboard()
@@ -526,7 +525,7 @@ Partial Public Class frmMain
         Dim DevReference As Integer
 
         FullName = lblFullName.Text.Trim
-        DevReference = hs.GetDeviceRefByName(FullName)
+        DevReference = GlobalState.CurrentDevRef
         ClipName = "@@.DeviceStringByName(" & Chr(34) & FullName & Chr(34) & ")"
         ClipDevRef = "@@.DeviceString(" & DevReference.ToString() & ")"
         UpdateClipboard()
@@ -598,7 +597,7 @@ Partial Public Class frmMain
         ClipName = "@@.GetDeviceRefByName(" & Chr(34) & FullName & Chr(34) & ")"
         ' The ref form is the bare number with no "@@", so the replace in UpdateClipboard leaves
         ' it as it is.
-        ClipDevRef = hs.GetDeviceRefByName(FullName).ToString
+        ClipDevRef = GlobalState.CurrentDevRef.ToString
         UpdateClipboard()
     End Sub
 
@@ -607,7 +606,7 @@ Partial Public Class frmMain
         Dim DevReference As Integer
 
         FullName = lblFullName.Text.Trim
-        DevReference = hs.GetDeviceRefByName(FullName)
+        DevReference = GlobalState.CurrentDevRef
         ClipName = "@@.DeviceTimeByName(" & Chr(34) & FullName & Chr(34) & ")"
         ClipDevRef = "@@.DeviceTime(" & DevReference.ToString() & ")"
         UpdateClipboard()
@@ -618,7 +617,7 @@ Partial Public Class frmMain
         Dim DevReference As Integer
 
         FullName = lblFullName.Text.Trim
-        DevReference = hs.GetDeviceRefByName(FullName)
+        DevReference = GlobalState.CurrentDevRef
         ClipName = "@@.DeviceDateTime(@@.GetDeviceRefByName(" & Chr(34) & FullName & Chr(34) & "))"
         ClipDevRef = "@@.DeviceDateTime(" & DevReference.ToString() & ")"
         UpdateClipboard()
@@ -629,7 +628,7 @@ Partial Public Class frmMain
         Dim DevReference As Integer
 
         FullName = lblFullName.Text.Trim
-        DevReference = hs.GetDeviceRefByName(FullName)
+        DevReference = GlobalState.CurrentDevRef
         ClipName = "@@.DeviceLastChangeRef(@@.GetDeviceRefByName(" & Chr(34) & FullName & Chr(34) & "))"
         ClipDevRef = "@@.DeviceLastChangeRef(" & DevReference.ToString() & ")"
         UpdateClipboard()
@@ -707,7 +706,7 @@ Partial Public Class frmMain
         Dim DevReference As Integer
 
         FullName = lblFullName.Text.Trim
-        DevReference = hs.GetDeviceRefByName(FullName)
+        DevReference = GlobalState.CurrentDevRef
         ClipDevRef = "@@.CAPIGetStatus(" & DevReference.ToString() & ").Status"
         ClipName = "@@.CAPIGetStatus(@@.GetDeviceRefByName(" & Chr(34) & FullName & Chr(34) & ")).Status"
         UpdateClipboard()
@@ -718,7 +717,7 @@ Partial Public Class frmMain
         Dim DevReference As String
 
         FullName = lblFullName.Text.Trim
-        DevReference = CStr(hs.GetDeviceRefByName(FullName))
+        DevReference = CStr(GlobalState.CurrentDevRef)
         ClipName = "Dim s as String = CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & FullName & Chr(34) & ")),Scheduler.Classes.DeviceClass).Device_Type_String(@@)"
         ClipDevRef = "Dim s as String = CType(@@.GetDeviceByRef(" & DevReference.ToString() & "),Scheduler.Classes.DeviceClass).Device_Type_String(@@)"
         UpdateClipboard()

@@ -145,7 +145,7 @@ Partial Public Class frmMain
                 ' digits.
                 Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & CType(i, HomeSeerAPI.Enums.dvMISC).ToString
                 Dim s2 As String = lblFullName.Text.Trim
-                Dim s3 As String = CType(hs.GetDeviceRefByName(s2), String)
+                Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
                 ' ClipName looks the device up by its full name when the script runs. ClipDevRef
                 ' below fixes the current ref number into the snippet text. Both snippets keep the
                 ' @@ markers and an XXXX body line.
@@ -158,7 +158,7 @@ Partial Public Class frmMain
                 Dim i As Integer = 1048576 'MISC_Dim_Preset = &H100000 
                 Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & CType(i, HomeSeerAPI.Enums.dvMISC).ToString
                 Dim s2 As String = lblFullName.Text.Trim
-                Dim s3 As String = CType(hs.GetDeviceRefByName(s2), String)
+                Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
                 ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
                 ClipDevRef = "If CType(@@.GetDeviceByRef(" & s3.ToString & "),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
@@ -168,7 +168,7 @@ Partial Public Class frmMain
                 Dim i As Integer = 32 'MISC_SetDimLevels = &H20
                 Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & CType(i, HomeSeerAPI.Enums.dvMISC).ToString
                 Dim s2 As String = lblFullName.Text.Trim
-                Dim s3 As String = CType(hs.GetDeviceRefByName(s2), String)
+                Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
                 ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
                 ClipDevRef = "If CType(@@.GetDeviceByRef(" & s3.ToString & "),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
@@ -178,7 +178,7 @@ Partial Public Class frmMain
                 Dim i As Integer = 128 'MISC_NO_STATUS_CHANGE = &H80
                 Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & CType(i, HomeSeerAPI.Enums.dvMISC).ToString
                 Dim s2 As String = lblFullName.Text.Trim
-                Dim s3 As String = CType(hs.GetDeviceRefByName(s2), String)
+                Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
                 ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
                 ClipDevRef = "If CType(@@.GetDeviceByRef(" & s3.ToString & "),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
@@ -188,7 +188,7 @@ Partial Public Class frmMain
                 Dim i As Integer = 2048 'MISC_PreFormatted = &H800
                 Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & CType(i, HomeSeerAPI.Enums.dvMISC).ToString
                 Dim s2 As String = lblFullName.Text.Trim
-                Dim s3 As String = CType(hs.GetDeviceRefByName(s2), String)
+                Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
                 ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
                 ClipDevRef = "If CType(@@.GetDeviceByRef(" & s3.ToString & "),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
@@ -198,7 +198,7 @@ Partial Public Class frmMain
                 Dim i As Integer = 262144 'MISC_NoLog = &H40000
                 Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & CType(i, HomeSeerAPI.Enums.dvMISC).ToString
                 Dim s2 As String = lblFullName.Text.Trim
-                Dim s3 As String = CType(hs.GetDeviceRefByName(s2), String)
+                Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
                 ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
                 ClipDevRef = "If CType(@@.GetDeviceByRef(" & s3.ToString & "),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
@@ -208,7 +208,7 @@ Partial Public Class frmMain
                 Dim i As Integer = 8 'MISC_Unique = &H8
                 Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & CType(i, HomeSeerAPI.Enums.dvMISC).ToString
                 Dim s2 As String = lblFullName.Text.Trim
-                Dim s3 As String = CType(hs.GetDeviceRefByName(s2), String)
+                Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
                 ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
                 ClipDevRef = "If CType(@@.GetDeviceByRef(" & s3.ToString & "),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
@@ -218,7 +218,7 @@ Partial Public Class frmMain
                 Dim i As Integer = 524288 'MISC_StatusByDayNotAllowed = &H80000 
                 Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & CType(i, HomeSeerAPI.Enums.dvMISC).ToString
                 Dim s2 As String = lblFullName.Text.Trim
-                Dim s3 As String = CType(hs.GetDeviceRefByName(s2), String)
+                Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
                 ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
                 ClipDevRef = "If CType(@@.GetDeviceByRef(" & s3.ToString & "),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
@@ -228,7 +228,7 @@ Partial Public Class frmMain
                 Dim i As Integer = 131072 'MISC_Untrapped = &H20000
                 Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & CType(i, HomeSeerAPI.Enums.dvMISC).ToString
                 Dim s2 As String = lblFullName.Text.Trim
-                Dim s3 As String = CType(hs.GetDeviceRefByName(s2), String)
+                Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
                 ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
                 ClipDevRef = "If CType(@@.GetDeviceByRef(" & s3.ToString & "),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
@@ -238,7 +238,7 @@ Partial Public Class frmMain
                 Dim i As Integer = 4096 'MISC_Virtual = &H1000
                 Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & CType(i, HomeSeerAPI.Enums.dvMISC).ToString
                 Dim s2 As String = lblFullName.Text.Trim
-                Dim s3 As String = CType(hs.GetDeviceRefByName(s2), String)
+                Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
                 ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
                 ClipDevRef = "If CType(@@.GetDeviceByRef(" & s3.ToString & "),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
@@ -248,7 +248,7 @@ Partial Public Class frmMain
                 Dim i As Integer = 256 'MISC_Calculate = &H100
                 Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & CType(i, HomeSeerAPI.Enums.dvMISC).ToString
                 Dim s2 As String = lblFullName.Text.Trim
-                Dim s3 As String = CType(hs.GetDeviceRefByName(s2), String)
+                Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
                 ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
                 ClipDevRef = "If CType(@@.GetDeviceByRef(" & s3.ToString & "),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
@@ -258,7 +258,7 @@ Partial Public Class frmMain
                 Dim i As Integer = 16 'MISC_ShowValues = &H10 
                 Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & CType(i, HomeSeerAPI.Enums.dvMISC).ToString
                 Dim s2 As String = lblFullName.Text.Trim
-                Dim s3 As String = CType(hs.GetDeviceRefByName(s2), String)
+                Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
                 ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
                 ClipDevRef = "If CType(@@.GetDeviceByRef(" & s3.ToString & "),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
@@ -268,7 +268,7 @@ Partial Public Class frmMain
                 Dim i As Integer = 1024 'MISC_Solar = &H400
                 Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & CType(i, HomeSeerAPI.Enums.dvMISC).ToString
                 Dim s2 As String = lblFullName.Text.Trim
-                Dim s3 As String = CType(hs.GetDeviceRefByName(s2), String)
+                Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
                 ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
                 ClipDevRef = "If CType(@@.GetDeviceByRef(" & s3.ToString & "),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
@@ -278,7 +278,7 @@ Partial Public Class frmMain
             ' no enum value.
             Case 13
                 Dim s2 As String = lblFullName.Text.Trim
-                Dim s3 As String = CType(hs.GetDeviceRefByName(s2), String)
+                Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
                 ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).Status_Support(@@) Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
                 ClipDevRef = "If CType(@@.GetDeviceByRef(" & s3.ToString & "),Scheduler.Classes.DeviceClass).Status_Support(@@) Then" & vbCrLf & _
@@ -286,7 +286,7 @@ Partial Public Class frmMain
                 UpdateClipboard()
             Case 14
                 Dim s2 As String = lblFullName.Text.Trim
-                Dim s3 As String = CType(hs.GetDeviceRefByName(s2), String)
+                Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
                 ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).Can_Dim(@@) Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
                 ClipDevRef = "If CType(@@.GetDeviceByRef(" & s3.ToString & "),Scheduler.Classes.DeviceClass).Can_Dim(@@) Then" & vbCrLf & _
@@ -310,7 +310,7 @@ Partial Public Class frmMain
         Dim ss2 As String = SS(0)
         CUString = "ePairControlUse." & ss2
         Dim s2 As String = lblFullName.Text.Trim
-        Dim s3 As String = CType(hs.GetDeviceRefByName(s2), String)
+        Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
         ClipDevRef = "Dim cc As CAPIControl = @@.CAPIGetSingleControlByUse(" & s3.ToString & ", " & CUString & ")"
         ' Only the "_Dim" use gets the extra lines. They set an example ControlValue of 50 and
         ' send the control through CAPIControlHandler.
@@ -372,7 +372,7 @@ Partial Public Class frmMain
 
     Private Sub picCAPIValue_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picCAPIValue.Click
         Dim s2 As String = lblFullName.Text.Trim
-        Dim s3 As Integer = CType(hs.GetDeviceRefByName(s2), Integer)
+        Dim s3 As Integer = CType(GlobalState.CurrentDevRef, Integer)
         ClipDevRef = "@@.CAPIGetStatus(" & s3.ToString & ").Value"
         ClipName = "@@.CAPIGetStatus(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")).Value"
         UpdateClipboard()
@@ -638,7 +638,7 @@ Partial Public Class frmMain
 #Region "clipboard buttons"
     Private Sub picLocation2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picLocation2.Click
         Dim s2 As String = lblFullName.Text.Trim
-        Dim s3 As Integer = CType(hs.GetDeviceRefByName(s2), Integer)
+        Dim s3 As Integer = CType(GlobalState.CurrentDevRef, Integer)
         ClipName = "(CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).Location2(@@))"
         ClipDevRef = "(CType(@@.GetDeviceByRef(" & s3.ToString & "),Scheduler.Classes.DeviceClass).Location2(@@))"
         UpdateClipboard()
@@ -646,14 +646,14 @@ Partial Public Class frmMain
 
     Private Sub picLocation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picLocation.Click
         Dim s2 As String = lblFullName.Text.Trim
-        Dim s3 As Integer = CType(hs.GetDeviceRefByName(s2), Integer)
+        Dim s3 As Integer = CType(GlobalState.CurrentDevRef, Integer)
         ClipName = "(CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).Location(@@))"
         ClipDevRef = "(CType(@@.GetDeviceByRef(" & s3.ToString & "),Scheduler.Classes.DeviceClass).Location(@@))"
         UpdateClipboard()
     End Sub
     Private Sub picName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picName.Click
         Dim s2 As String = lblFullName.Text.Trim
-        Dim s3 As Integer = CType(hs.GetDeviceRefByName(s2), Integer)
+        Dim s3 As Integer = CType(GlobalState.CurrentDevRef, Integer)
         ClipName = "(CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).Name(@@))"
         ClipDevRef = "(CType(@@.GetDeviceByRef(" & s3.ToString & "),Scheduler.Classes.DeviceClass).Name(@@))"
         UpdateClipboard()
@@ -675,7 +675,7 @@ Partial Public Class frmMain
     
     Private Sub picInterface_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picInterface.Click
         Dim s2 As String = lblFullName.Text.Trim
-        Dim s3 As Integer = CType(hs.GetDeviceRefByName(s2), Integer)
+        Dim s3 As Integer = CType(GlobalState.CurrentDevRef, Integer)
         ClipName = "(CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).Interface(@@))"
         ClipDevRef = "(CType(@@.GetDeviceByRef(" & s3.ToString & "),Scheduler.Classes.DeviceClass).Interface(@@))"
         UpdateClipboard()
@@ -684,7 +684,7 @@ Partial Public Class frmMain
 
     Private Sub picDeviceInfoAPI_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picDeviceInfoAPI.Click
         Dim s2 As String = lblFullName.Text.Trim
-        Dim s3 As Integer = CType(hs.GetDeviceRefByName(s2), Integer)
+        Dim s3 As Integer = CType(GlobalState.CurrentDevRef, Integer)
         ClipName = "dim s as string = CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).DeviceType_Get(@@).Device_API_Description"
         ' The ref variant is built in two steps. The snippet declares a String s to receive the
         ' description.
@@ -694,7 +694,7 @@ Partial Public Class frmMain
     End Sub
     Private Sub picDeviceInfoType_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picDeviceInfoType.Click
         Dim s2 As String = lblFullName.Text.Trim
-        Dim s3 As Integer = CType(hs.GetDeviceRefByName(s2), Integer)
+        Dim s3 As Integer = CType(GlobalState.CurrentDevRef, Integer)
         ClipName = "dim s as string = CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).DeviceType_Get(@@).Device_Type_Description"
         ClipDevRef = "dim s as string = CType(@@.GetDeviceByRef("
         ClipDevRef &= s3.ToString & "),Scheduler.Classes.DeviceClass).DeviceType_Get(@@).Device_Type_Description"
@@ -703,7 +703,7 @@ Partial Public Class frmMain
     End Sub
     Private Sub picDeviceInfoSubType_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picDeviceInfoSubType.Click
         Dim s2 As String = lblFullName.Text.Trim
-        Dim s3 As Integer = CType(hs.GetDeviceRefByName(s2), Integer)
+        Dim s3 As Integer = CType(GlobalState.CurrentDevRef, Integer)
         ClipName = "dim s as string = CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).DeviceType_Get(@@).Device_SubType_Description"
         ClipDevRef = "dim s as string = CType(@@.GetDeviceByRef("
         ClipDevRef &= s3.ToString & "),Scheduler.Classes.DeviceClass).DeviceType_Get(@@).Device_SubType_Description"

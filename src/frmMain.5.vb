@@ -63,7 +63,7 @@ Partial Public Class frmMain
 
     Private Sub picValueGraphic_Click(sender As Object, e As EventArgs) Handles picValueGraphic.Click
         Dim DevName As String = lblFullName.Text.Trim
-        Dim DevRef As Integer = Util.hs.GetDeviceRefByName(DevName)
+        Dim DevRef As Integer = GlobalState.CurrentDevRef
         ' This variant looks the device up by name each time the script runs. The name is placed
         ' between doubled quotes so it becomes a string literal.
         ClipName = "Dim s as String = @@.DeviceVGP_GetGraphic(@@.GetDeviceRefByName(""" & DevName & """),@@.DeviceValueEx(@@.GetDeviceRefByName(""" & DevName & """)))"

@@ -88,6 +88,8 @@ Public Class JobTests
         Server.CAPIControlHandler(New CAPIControl With {.Ref = 101, .ControlValue = 100})
         OnUi(Sub() f.btnRefresh.PerformClick())
         Assert.Equal({"100", "On"}, FromUi(Function() {f.lblTopDeviceValue.Text, f.txtTopStatus.Text}))
+        ShowDevice(104)
+        Assert.Equal({"B2", "B2", "Bright"}, FromUi(Function() {f.lblAddress.Text, f.lblCode.Text, f.txtString.Text}))
         ShowDevice(120)
         Assert.Equal("Sunny" & vbLf & "<img src='/images/sun.png'>", FromUi(Function() f.txtString.Text))
         Assert.Equal("Sunny<br /><img src='http://127.0.0.1:8089/images/sun.png'>", FromUi(Function() f.webDevString.Document.GetElementById("MainDiv").InnerHtml))
