@@ -139,11 +139,7 @@ Partial Public Class frmMain
         ' these cases. With no row selected nothing is copied.
         Select Case val
             Case 0
-                Dim i As Integer = 512 'MISC_BIDirectional = &H200
-                ' Enum ToString gives the member name for a defined value, for example 512 (&H200)
-                ' as a dvMISC member name. A value the enum does not define comes back as its
-                ' digits.
-                Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & CType(i, HomeSeerAPI.Enums.dvMISC).ToString
+                Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & HomeSeerAPI.Enums.dvMISC.AUTO_VOICE_COMMAND.ToString
                 Dim s2 As String = lblFullName.Text.Trim
                 Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
                 ' ClipName looks the device up by its full name when the script runs. ClipDevRef
@@ -155,8 +151,7 @@ Partial Public Class frmMain
                 "    XXXX" & vbCrLf & "End If"
                 UpdateClipboard()
             Case 1
-                Dim i As Integer = 1048576 'MISC_Dim_Preset = &H100000 
-                Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & CType(i, HomeSeerAPI.Enums.dvMISC).ToString
+                Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & HomeSeerAPI.Enums.dvMISC.CONTROL_POPUP.ToString
                 Dim s2 As String = lblFullName.Text.Trim
                 Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
                 ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
@@ -165,8 +160,7 @@ Partial Public Class frmMain
                 "    XXXX" & vbCrLf & "End If"
                 UpdateClipboard()
             Case 2
-                Dim i As Integer = 32 'MISC_SetDimLevels = &H20
-                Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & CType(i, HomeSeerAPI.Enums.dvMISC).ToString
+                Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & HomeSeerAPI.Enums.dvMISC.HIDDEN.ToString
                 Dim s2 As String = lblFullName.Text.Trim
                 Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
                 ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
@@ -175,8 +169,7 @@ Partial Public Class frmMain
                 "    XXXX" & vbCrLf & "End If"
                 UpdateClipboard()
             Case 3
-                Dim i As Integer = 128 'MISC_NO_STATUS_CHANGE = &H80
-                Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & CType(i, HomeSeerAPI.Enums.dvMISC).ToString
+                Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & HomeSeerAPI.Enums.dvMISC.INCLUDE_POWERFAIL.ToString
                 Dim s2 As String = lblFullName.Text.Trim
                 Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
                 ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
@@ -185,8 +178,7 @@ Partial Public Class frmMain
                 "    XXXX" & vbCrLf & "End If"
                 UpdateClipboard()
             Case 4
-                Dim i As Integer = 2048 'MISC_PreFormatted = &H800
-                Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & CType(i, HomeSeerAPI.Enums.dvMISC).ToString
+                Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & HomeSeerAPI.Enums.dvMISC.MYHS_DEVICE_CHANGE_NOTIFY.ToString
                 Dim s2 As String = lblFullName.Text.Trim
                 Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
                 ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
@@ -195,8 +187,7 @@ Partial Public Class frmMain
                 "    XXXX" & vbCrLf & "End If"
                 UpdateClipboard()
             Case 5
-                Dim i As Integer = 262144 'MISC_NoLog = &H40000
-                Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & CType(i, HomeSeerAPI.Enums.dvMISC).ToString
+                Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & HomeSeerAPI.Enums.dvMISC.NO_GRAPHICS_DISPLAY.ToString
                 Dim s2 As String = lblFullName.Text.Trim
                 Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
                 ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
@@ -205,8 +196,7 @@ Partial Public Class frmMain
                 "    XXXX" & vbCrLf & "End If"
                 UpdateClipboard()
             Case 6
-                Dim i As Integer = 8 'MISC_Unique = &H8
-                Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & CType(i, HomeSeerAPI.Enums.dvMISC).ToString
+                Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & HomeSeerAPI.Enums.dvMISC.NO_LOG.ToString
                 Dim s2 As String = lblFullName.Text.Trim
                 Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
                 ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
@@ -215,8 +205,7 @@ Partial Public Class frmMain
                 "    XXXX" & vbCrLf & "End If"
                 UpdateClipboard()
             Case 7
-                Dim i As Integer = 524288 'MISC_StatusByDayNotAllowed = &H80000 
-                Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & CType(i, HomeSeerAPI.Enums.dvMISC).ToString
+                Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & HomeSeerAPI.Enums.dvMISC.NO_STATUS_DISPLAY.ToString
                 Dim s2 As String = lblFullName.Text.Trim
                 Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
                 ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
@@ -225,8 +214,7 @@ Partial Public Class frmMain
                 "    XXXX" & vbCrLf & "End If"
                 UpdateClipboard()
             Case 8
-                Dim i As Integer = 131072 'MISC_Untrapped = &H20000
-                Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & CType(i, HomeSeerAPI.Enums.dvMISC).ToString
+                Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & HomeSeerAPI.Enums.dvMISC.NO_STATUS_TRIGGER.ToString
                 Dim s2 As String = lblFullName.Text.Trim
                 Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
                 ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
@@ -235,8 +223,7 @@ Partial Public Class frmMain
                 "    XXXX" & vbCrLf & "End If"
                 UpdateClipboard()
             Case 9
-                Dim i As Integer = 4096 'MISC_Virtual = &H1000
-                Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & CType(i, HomeSeerAPI.Enums.dvMISC).ToString
+                Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & HomeSeerAPI.Enums.dvMISC.SET_DOES_NOT_CHANGE_LAST_CHANGE.ToString
                 Dim s2 As String = lblFullName.Text.Trim
                 Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
                 ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
@@ -245,8 +232,7 @@ Partial Public Class frmMain
                 "    XXXX" & vbCrLf & "End If"
                 UpdateClipboard()
             Case 10
-                Dim i As Integer = 256 'MISC_Calculate = &H100
-                Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & CType(i, HomeSeerAPI.Enums.dvMISC).ToString
+                Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & HomeSeerAPI.Enums.dvMISC.SHOW_VALUES.ToString
                 Dim s2 As String = lblFullName.Text.Trim
                 Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
                 ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
@@ -255,8 +241,7 @@ Partial Public Class frmMain
                 "    XXXX" & vbCrLf & "End If"
                 UpdateClipboard()
             Case 11
-                Dim i As Integer = 16 'MISC_ShowValues = &H10 
-                Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & CType(i, HomeSeerAPI.Enums.dvMISC).ToString
+                Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & HomeSeerAPI.Enums.dvMISC.STATUS_ONLY.ToString
                 Dim s2 As String = lblFullName.Text.Trim
                 Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
                 ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
@@ -265,8 +250,7 @@ Partial Public Class frmMain
                 "    XXXX" & vbCrLf & "End If"
                 UpdateClipboard()
             Case 12
-                Dim i As Integer = 1024 'MISC_Solar = &H400
-                Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & CType(i, HomeSeerAPI.Enums.dvMISC).ToString
+                Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & HomeSeerAPI.Enums.dvMISC.VOICE_COMMAND_CONFIRM.ToString
                 Dim s2 As String = lblFullName.Text.Trim
                 Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
                 ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _

@@ -65,7 +65,7 @@ Namespace HomeSeerAPI
             Child = 4
         End Enum
 
-        ' The numbers are those that frmMain.picMisc_Click copies for the rows of the Misc tab.
+        ' The flags that the Misc tab lists and copies, one bit each.
         Public Enum dvMISC
             NO_LOG = 8
             STATUS_ONLY = 16
