@@ -23,7 +23,7 @@ Partial Public Class frmMain
 
         ' Resizing never goes below 805 x 625, so at the narrowest the label and the hover box are
         ' still 615 wide.
-        MinimumSize = New Size(805, 625)
+        MinimumSize = New Size(MinFormWidth, MinFormHeight)
     End Sub
 
 
