@@ -42,7 +42,7 @@ Partial Public Class frmMain
         Dim cTypeFirst As String ' the first controlType found
         Dim PairUse As Integer
         Dim ImageObject As Bitmap
-        Dim client As System.Net.WebClient = New System.Net.WebClient()
+        Dim ImageClient As System.Net.WebClient = New System.Net.WebClient()
 
         DevReference = GlobalState.CurrentDevRef
 
@@ -90,7 +90,7 @@ Partial Public Class frmMain
             ' The download runs on the UI thread and blocks it until the server answers. A failed
             ' download or an image that cannot be decoded throws out of this method, and the later
             ' tabs are left unfilled.
-            ImageObject = CType(Image.FromStream(New System.IO.MemoryStream(client.DownloadData(Url))), Bitmap)
+            ImageObject = CType(Image.FromStream(New System.IO.MemoryStream(ImageClient.DownloadData(Url))), Bitmap)
 
             If picStatusImage.Image IsNot Nothing Then picStatusImage.Image.Dispose()
             picStatusImage.Image = ImageObject
@@ -100,7 +100,7 @@ Partial Public Class frmMain
             picStatusImage.Hide()
             lblNoGraphic.Show()
         End If
-        client.Dispose()
+        ImageClient.Dispose()
 
         ' ============================================================== 
         ' List the VSPairs

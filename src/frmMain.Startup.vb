@@ -53,6 +53,7 @@ Partial Public Class frmMain
 
         Dim DllLocation As String = My.Application.Info.DirectoryPath
         Dim TextFile As String
+        Dim LocationLabel As String
 
         Dim ToolTip1 As New ToolTip()
         Dim ToolTip2 As New ToolTip()
@@ -186,14 +187,14 @@ Partial Public Class frmMain
         Call Log("Device String Web Control Initialized")
 
         Dim VerSite() As String
-        Dim ProdursrSite As String
+        Dim ProgramVersion As String
         Try
             VerSite = GetCurrentVersion("galteRel")
 
-            ProdursrSite = Version()
+            ProgramVersion = Version()
             ' GetCurrentVersion returns "0" on failure, so the button stays hidden. A non-numeric
             ' version throws and is logged below.
-            If CDbl(VerSite(0)) > CDbl(ProdursrSite) Then
+            If CDbl(VerSite(0)) > CDbl(ProgramVersion) Then
                 btnNewVersion.Text = "Version " & VerSite(0).Trim & " is Available"
                 btnNewVersion.Show()
 
@@ -282,14 +283,14 @@ Partial Public Class frmMain
         Call DisplayDeviceInfo()
         Call Log("Initial Device Information Populated on all Tabs")
 
-        TextFile = hs.GetINISetting("Settings", "gLocLabel2", "", "")
+        LocationLabel = hs.GetINISetting("Settings", "gLocLabel2", "", "")
         ' Column 0 is Location2 and column 1 is Location1, matching LoadDevicesTable.
-        grdDevices.Columns(0).HeaderText = TextFile
-        LblLocation2Alias.Text = TextFile
+        grdDevices.Columns(0).HeaderText = LocationLabel
+        LblLocation2Alias.Text = LocationLabel
 
-        TextFile = hs.GetINISetting("Settings", "gLocLabel", "", "")
-        grdDevices.Columns(1).HeaderText = TextFile
-        lblLocationAlias.Text = TextFile
+        LocationLabel = hs.GetINISetting("Settings", "gLocLabel", "", "")
+        grdDevices.Columns(1).HeaderText = LocationLabel
+        lblLocationAlias.Text = LocationLabel
 
         For Each key As String In GlobalState.DuplicateNames.Keys
             lstDuplicateNames.Items.Add(key)

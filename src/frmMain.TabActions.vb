@@ -139,141 +139,141 @@ Partial Public Class frmMain
         ' these cases. With no row selected nothing is copied.
         Select Case val
             Case 0
-                Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & HomeSeerAPI.Enums.dvMISC.AUTO_VOICE_COMMAND.ToString
-                Dim s2 As String = lblFullName.Text.Trim
-                Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
+                Dim MiscFlag As String = "HomeSeerAPI.Enums.dvMisc." & HomeSeerAPI.Enums.dvMISC.AUTO_VOICE_COMMAND.ToString
+                Dim FullName As String = lblFullName.Text.Trim
+                Dim DevReference As Integer = GlobalState.CurrentDevRef
                 ' ClipName looks the device up by its full name when the script runs. ClipDevRef
                 ' below fixes the current ref number into the snippet text. Both snippets keep the
                 ' @@ markers and an XXXX body line.
-                ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
+                ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & FullName & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & MiscFlag & ") Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
-                ClipDevRef = "If CType(@@.GetDeviceByRef(" & s3.ToString & "),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
+                ClipDevRef = "If CType(@@.GetDeviceByRef(" & DevReference.ToString & "),Scheduler.Classes.DeviceClass).MISC_Check(@@," & MiscFlag & ") Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
                 UpdateClipboard()
             Case 1
-                Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & HomeSeerAPI.Enums.dvMISC.CONTROL_POPUP.ToString
-                Dim s2 As String = lblFullName.Text.Trim
-                Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
-                ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
+                Dim MiscFlag As String = "HomeSeerAPI.Enums.dvMisc." & HomeSeerAPI.Enums.dvMISC.CONTROL_POPUP.ToString
+                Dim FullName As String = lblFullName.Text.Trim
+                Dim DevReference As Integer = GlobalState.CurrentDevRef
+                ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & FullName & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & MiscFlag & ") Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
-                ClipDevRef = "If CType(@@.GetDeviceByRef(" & s3.ToString & "),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
+                ClipDevRef = "If CType(@@.GetDeviceByRef(" & DevReference.ToString & "),Scheduler.Classes.DeviceClass).MISC_Check(@@," & MiscFlag & ") Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
                 UpdateClipboard()
             Case 2
-                Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & HomeSeerAPI.Enums.dvMISC.HIDDEN.ToString
-                Dim s2 As String = lblFullName.Text.Trim
-                Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
-                ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
+                Dim MiscFlag As String = "HomeSeerAPI.Enums.dvMisc." & HomeSeerAPI.Enums.dvMISC.HIDDEN.ToString
+                Dim FullName As String = lblFullName.Text.Trim
+                Dim DevReference As Integer = GlobalState.CurrentDevRef
+                ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & FullName & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & MiscFlag & ") Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
-                ClipDevRef = "If CType(@@.GetDeviceByRef(" & s3.ToString & "),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
+                ClipDevRef = "If CType(@@.GetDeviceByRef(" & DevReference.ToString & "),Scheduler.Classes.DeviceClass).MISC_Check(@@," & MiscFlag & ") Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
                 UpdateClipboard()
             Case 3
-                Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & HomeSeerAPI.Enums.dvMISC.INCLUDE_POWERFAIL.ToString
-                Dim s2 As String = lblFullName.Text.Trim
-                Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
-                ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
+                Dim MiscFlag As String = "HomeSeerAPI.Enums.dvMisc." & HomeSeerAPI.Enums.dvMISC.INCLUDE_POWERFAIL.ToString
+                Dim FullName As String = lblFullName.Text.Trim
+                Dim DevReference As Integer = GlobalState.CurrentDevRef
+                ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & FullName & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & MiscFlag & ") Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
-                ClipDevRef = "If CType(@@.GetDeviceByRef(" & s3.ToString & "),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
+                ClipDevRef = "If CType(@@.GetDeviceByRef(" & DevReference.ToString & "),Scheduler.Classes.DeviceClass).MISC_Check(@@," & MiscFlag & ") Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
                 UpdateClipboard()
             Case 4
-                Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & HomeSeerAPI.Enums.dvMISC.MYHS_DEVICE_CHANGE_NOTIFY.ToString
-                Dim s2 As String = lblFullName.Text.Trim
-                Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
-                ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
+                Dim MiscFlag As String = "HomeSeerAPI.Enums.dvMisc." & HomeSeerAPI.Enums.dvMISC.MYHS_DEVICE_CHANGE_NOTIFY.ToString
+                Dim FullName As String = lblFullName.Text.Trim
+                Dim DevReference As Integer = GlobalState.CurrentDevRef
+                ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & FullName & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & MiscFlag & ") Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
-                ClipDevRef = "If CType(@@.GetDeviceByRef(" & s3.ToString & "),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
+                ClipDevRef = "If CType(@@.GetDeviceByRef(" & DevReference.ToString & "),Scheduler.Classes.DeviceClass).MISC_Check(@@," & MiscFlag & ") Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
                 UpdateClipboard()
             Case 5
-                Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & HomeSeerAPI.Enums.dvMISC.NO_GRAPHICS_DISPLAY.ToString
-                Dim s2 As String = lblFullName.Text.Trim
-                Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
-                ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
+                Dim MiscFlag As String = "HomeSeerAPI.Enums.dvMisc." & HomeSeerAPI.Enums.dvMISC.NO_GRAPHICS_DISPLAY.ToString
+                Dim FullName As String = lblFullName.Text.Trim
+                Dim DevReference As Integer = GlobalState.CurrentDevRef
+                ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & FullName & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & MiscFlag & ") Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
-                ClipDevRef = "If CType(@@.GetDeviceByRef(" & s3.ToString & "),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
+                ClipDevRef = "If CType(@@.GetDeviceByRef(" & DevReference.ToString & "),Scheduler.Classes.DeviceClass).MISC_Check(@@," & MiscFlag & ") Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
                 UpdateClipboard()
             Case 6
-                Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & HomeSeerAPI.Enums.dvMISC.NO_LOG.ToString
-                Dim s2 As String = lblFullName.Text.Trim
-                Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
-                ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
+                Dim MiscFlag As String = "HomeSeerAPI.Enums.dvMisc." & HomeSeerAPI.Enums.dvMISC.NO_LOG.ToString
+                Dim FullName As String = lblFullName.Text.Trim
+                Dim DevReference As Integer = GlobalState.CurrentDevRef
+                ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & FullName & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & MiscFlag & ") Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
-                ClipDevRef = "If CType(@@.GetDeviceByRef(" & s3.ToString & "),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
+                ClipDevRef = "If CType(@@.GetDeviceByRef(" & DevReference.ToString & "),Scheduler.Classes.DeviceClass).MISC_Check(@@," & MiscFlag & ") Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
                 UpdateClipboard()
             Case 7
-                Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & HomeSeerAPI.Enums.dvMISC.NO_STATUS_DISPLAY.ToString
-                Dim s2 As String = lblFullName.Text.Trim
-                Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
-                ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
+                Dim MiscFlag As String = "HomeSeerAPI.Enums.dvMisc." & HomeSeerAPI.Enums.dvMISC.NO_STATUS_DISPLAY.ToString
+                Dim FullName As String = lblFullName.Text.Trim
+                Dim DevReference As Integer = GlobalState.CurrentDevRef
+                ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & FullName & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & MiscFlag & ") Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
-                ClipDevRef = "If CType(@@.GetDeviceByRef(" & s3.ToString & "),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
+                ClipDevRef = "If CType(@@.GetDeviceByRef(" & DevReference.ToString & "),Scheduler.Classes.DeviceClass).MISC_Check(@@," & MiscFlag & ") Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
                 UpdateClipboard()
             Case 8
-                Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & HomeSeerAPI.Enums.dvMISC.NO_STATUS_TRIGGER.ToString
-                Dim s2 As String = lblFullName.Text.Trim
-                Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
-                ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
+                Dim MiscFlag As String = "HomeSeerAPI.Enums.dvMisc." & HomeSeerAPI.Enums.dvMISC.NO_STATUS_TRIGGER.ToString
+                Dim FullName As String = lblFullName.Text.Trim
+                Dim DevReference As Integer = GlobalState.CurrentDevRef
+                ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & FullName & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & MiscFlag & ") Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
-                ClipDevRef = "If CType(@@.GetDeviceByRef(" & s3.ToString & "),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
+                ClipDevRef = "If CType(@@.GetDeviceByRef(" & DevReference.ToString & "),Scheduler.Classes.DeviceClass).MISC_Check(@@," & MiscFlag & ") Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
                 UpdateClipboard()
             Case 9
-                Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & HomeSeerAPI.Enums.dvMISC.SET_DOES_NOT_CHANGE_LAST_CHANGE.ToString
-                Dim s2 As String = lblFullName.Text.Trim
-                Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
-                ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
+                Dim MiscFlag As String = "HomeSeerAPI.Enums.dvMisc." & HomeSeerAPI.Enums.dvMISC.SET_DOES_NOT_CHANGE_LAST_CHANGE.ToString
+                Dim FullName As String = lblFullName.Text.Trim
+                Dim DevReference As Integer = GlobalState.CurrentDevRef
+                ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & FullName & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & MiscFlag & ") Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
-                ClipDevRef = "If CType(@@.GetDeviceByRef(" & s3.ToString & "),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
+                ClipDevRef = "If CType(@@.GetDeviceByRef(" & DevReference.ToString & "),Scheduler.Classes.DeviceClass).MISC_Check(@@," & MiscFlag & ") Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
                 UpdateClipboard()
             Case 10
-                Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & HomeSeerAPI.Enums.dvMISC.SHOW_VALUES.ToString
-                Dim s2 As String = lblFullName.Text.Trim
-                Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
-                ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
+                Dim MiscFlag As String = "HomeSeerAPI.Enums.dvMisc." & HomeSeerAPI.Enums.dvMISC.SHOW_VALUES.ToString
+                Dim FullName As String = lblFullName.Text.Trim
+                Dim DevReference As Integer = GlobalState.CurrentDevRef
+                ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & FullName & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & MiscFlag & ") Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
-                ClipDevRef = "If CType(@@.GetDeviceByRef(" & s3.ToString & "),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
+                ClipDevRef = "If CType(@@.GetDeviceByRef(" & DevReference.ToString & "),Scheduler.Classes.DeviceClass).MISC_Check(@@," & MiscFlag & ") Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
                 UpdateClipboard()
             Case 11
-                Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & HomeSeerAPI.Enums.dvMISC.STATUS_ONLY.ToString
-                Dim s2 As String = lblFullName.Text.Trim
-                Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
-                ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
+                Dim MiscFlag As String = "HomeSeerAPI.Enums.dvMisc." & HomeSeerAPI.Enums.dvMISC.STATUS_ONLY.ToString
+                Dim FullName As String = lblFullName.Text.Trim
+                Dim DevReference As Integer = GlobalState.CurrentDevRef
+                ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & FullName & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & MiscFlag & ") Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
-                ClipDevRef = "If CType(@@.GetDeviceByRef(" & s3.ToString & "),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
+                ClipDevRef = "If CType(@@.GetDeviceByRef(" & DevReference.ToString & "),Scheduler.Classes.DeviceClass).MISC_Check(@@," & MiscFlag & ") Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
                 UpdateClipboard()
             Case 12
-                Dim s1 As String = "HomeSeerAPI.Enums.dvMisc." & HomeSeerAPI.Enums.dvMISC.VOICE_COMMAND_CONFIRM.ToString
-                Dim s2 As String = lblFullName.Text.Trim
-                Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
-                ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
+                Dim MiscFlag As String = "HomeSeerAPI.Enums.dvMisc." & HomeSeerAPI.Enums.dvMISC.VOICE_COMMAND_CONFIRM.ToString
+                Dim FullName As String = lblFullName.Text.Trim
+                Dim DevReference As Integer = GlobalState.CurrentDevRef
+                ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & FullName & Chr(34) & ")),Scheduler.Classes.DeviceClass).MISC_Check(@@," & MiscFlag & ") Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
-                ClipDevRef = "If CType(@@.GetDeviceByRef(" & s3.ToString & "),Scheduler.Classes.DeviceClass).MISC_Check(@@," & s1 & ") Then" & vbCrLf & _
+                ClipDevRef = "If CType(@@.GetDeviceByRef(" & DevReference.ToString & "),Scheduler.Classes.DeviceClass).MISC_Check(@@," & MiscFlag & ") Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
                 UpdateClipboard()
             ' Cases 13 and 14 test Status_Support and Can_Dim instead of a MISC flag, so they need
             ' no enum value.
             Case 13
-                Dim s2 As String = lblFullName.Text.Trim
-                Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
-                ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).Status_Support(@@) Then" & vbCrLf & _
+                Dim FullName As String = lblFullName.Text.Trim
+                Dim DevReference As Integer = GlobalState.CurrentDevRef
+                ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & FullName & Chr(34) & ")),Scheduler.Classes.DeviceClass).Status_Support(@@) Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
-                ClipDevRef = "If CType(@@.GetDeviceByRef(" & s3.ToString & "),Scheduler.Classes.DeviceClass).Status_Support(@@) Then" & vbCrLf & _
+                ClipDevRef = "If CType(@@.GetDeviceByRef(" & DevReference.ToString & "),Scheduler.Classes.DeviceClass).Status_Support(@@) Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
                 UpdateClipboard()
             Case 14
-                Dim s2 As String = lblFullName.Text.Trim
-                Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
-                ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).Can_Dim(@@) Then" & vbCrLf & _
+                Dim FullName As String = lblFullName.Text.Trim
+                Dim DevReference As Integer = GlobalState.CurrentDevRef
+                ClipName = "If CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & FullName & Chr(34) & ")),Scheduler.Classes.DeviceClass).Can_Dim(@@) Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
-                ClipDevRef = "If CType(@@.GetDeviceByRef(" & s3.ToString & "),Scheduler.Classes.DeviceClass).Can_Dim(@@) Then" & vbCrLf & _
+                ClipDevRef = "If CType(@@.GetDeviceByRef(" & DevReference.ToString & "),Scheduler.Classes.DeviceClass).Can_Dim(@@) Then" & vbCrLf & _
                 "    XXXX" & vbCrLf & "End If"
                 UpdateClipboard()
             ' Any row index above 14 lands here, so only the log shows it.
@@ -290,20 +290,20 @@ Partial Public Class frmMain
         End If
         ' The selected item text is split on "=", and the part before it is used as the
         ' ePairControlUse member name.
-        Dim SS() As String = lstControlUse.SelectedItem.ToString.Split(Convert.ToChar("="))
-        Dim ss2 As String = SS(0)
-        CUString = "ePairControlUse." & ss2
-        Dim s2 As String = lblFullName.Text.Trim
-        Dim s3 As String = CType(GlobalState.CurrentDevRef, String)
-        ClipDevRef = "Dim cc As CAPIControl = @@.CAPIGetSingleControlByUse(" & s3.ToString & ", " & CUString & ")"
+        Dim ItemParts() As String = lstControlUse.SelectedItem.ToString.Split(Convert.ToChar("="))
+        Dim UseName As String = ItemParts(0)
+        CUString = "ePairControlUse." & UseName
+        Dim FullName As String = lblFullName.Text.Trim
+        Dim DevReference As Integer = GlobalState.CurrentDevRef
+        ClipDevRef = "Dim cc As CAPIControl = @@.CAPIGetSingleControlByUse(" & DevReference.ToString & ", " & CUString & ")"
         ' Only the "_Dim" use gets the extra lines. They set an example ControlValue of 50 and
         ' send the control through CAPIControlHandler.
-        If ss2 = "_Dim" Then
+        If UseName = "_Dim" Then
             ClipDevRef &= vbCrLf & "cc.ControlValue = 50"
             ClipDevRef &= vbCrLf & "Dim cr as CAPIControlResponse = @@.CAPIControlHandler(cc)"
         End If
-        ClipName = "Dim cc As CAPIControl = @@.CAPIGetSingleControlByUse(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & "), " & CUString & ")"
-        If ss2 = "_Dim" Then
+        ClipName = "Dim cc As CAPIControl = @@.CAPIGetSingleControlByUse(@@.GetDeviceRefByName(" & Chr(34) & FullName & Chr(34) & "), " & CUString & ")"
+        If UseName = "_Dim" Then
             ClipName &= vbCrLf & "cc.ControlValue = 50"
             ClipName &= vbCrLf & "Dim cr as CAPIControlResponse = @@.CAPIControlHandler(cc)"
         End If
@@ -355,10 +355,10 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub picCAPIValue_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picCAPIValue.Click
-        Dim s2 As String = lblFullName.Text.Trim
-        Dim s3 As Integer = CType(GlobalState.CurrentDevRef, Integer)
-        ClipDevRef = "@@.CAPIGetStatus(" & s3.ToString & ").Value"
-        ClipName = "@@.CAPIGetStatus(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")).Value"
+        Dim FullName As String = lblFullName.Text.Trim
+        Dim DevReference As Integer = GlobalState.CurrentDevRef
+        ClipDevRef = "@@.CAPIGetStatus(" & DevReference.ToString & ").Value"
+        ClipName = "@@.CAPIGetStatus(@@.GetDeviceRefByName(" & Chr(34) & FullName & Chr(34) & ")).Value"
         UpdateClipboard()
     End Sub
 
@@ -381,22 +381,22 @@ Partial Public Class frmMain
             ' appended to.
             Dim w As IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(newfolder & "\HSdevices.csv", False)
             s = ""
-            Dim col3 As DataGridViewColumn
+            Dim column As DataGridViewColumn
 
-            For Each col3 In grdDevices.Columns
+            For Each column In grdDevices.Columns
                 ' Every field is wrapped in double quotes and followed by a comma. For example,
                 ' headers A and B give "A","B", after the last comma is cut off by Substring.
-                s &= Chr(34) & col3.HeaderText & Chr(34) & ","
+                s &= Chr(34) & column.HeaderText & Chr(34) & ","
             Next
             s = s.Substring(0, s.Length - 1)
             w.WriteLine(s)
 
-            For Each row1 As DataGridViewRow In grdDevices.Rows
+            For Each row As DataGridViewRow In grdDevices.Rows
                 s = ""
-                For Each cl As DataGridViewCell In row1.Cells
+                For Each cell As DataGridViewCell In row.Cells
                     ' Cell values are joined in grid column order, which gives the same column
                     ' order as the header line.
-                    s &= Chr(34) & cl.Value & Chr(34) & ","
+                    s &= Chr(34) & cell.Value & Chr(34) & ","
                 Next
                 s = s.Substring(0, s.Length - 1)
                 w.WriteLine(s)
@@ -621,25 +621,25 @@ Partial Public Class frmMain
 
 #Region "clipboard buttons"
     Private Sub picLocation2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picLocation2.Click
-        Dim s2 As String = lblFullName.Text.Trim
-        Dim s3 As Integer = CType(GlobalState.CurrentDevRef, Integer)
-        ClipName = "(CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).Location2(@@))"
-        ClipDevRef = "(CType(@@.GetDeviceByRef(" & s3.ToString & "),Scheduler.Classes.DeviceClass).Location2(@@))"
+        Dim FullName As String = lblFullName.Text.Trim
+        Dim DevReference As Integer = GlobalState.CurrentDevRef
+        ClipName = "(CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & FullName & Chr(34) & ")),Scheduler.Classes.DeviceClass).Location2(@@))"
+        ClipDevRef = "(CType(@@.GetDeviceByRef(" & DevReference.ToString & "),Scheduler.Classes.DeviceClass).Location2(@@))"
         UpdateClipboard()
     End Sub
 
     Private Sub picLocation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picLocation.Click
-        Dim s2 As String = lblFullName.Text.Trim
-        Dim s3 As Integer = CType(GlobalState.CurrentDevRef, Integer)
-        ClipName = "(CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).Location(@@))"
-        ClipDevRef = "(CType(@@.GetDeviceByRef(" & s3.ToString & "),Scheduler.Classes.DeviceClass).Location(@@))"
+        Dim FullName As String = lblFullName.Text.Trim
+        Dim DevReference As Integer = GlobalState.CurrentDevRef
+        ClipName = "(CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & FullName & Chr(34) & ")),Scheduler.Classes.DeviceClass).Location(@@))"
+        ClipDevRef = "(CType(@@.GetDeviceByRef(" & DevReference.ToString & "),Scheduler.Classes.DeviceClass).Location(@@))"
         UpdateClipboard()
     End Sub
     Private Sub picName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picName.Click
-        Dim s2 As String = lblFullName.Text.Trim
-        Dim s3 As Integer = CType(GlobalState.CurrentDevRef, Integer)
-        ClipName = "(CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).Name(@@))"
-        ClipDevRef = "(CType(@@.GetDeviceByRef(" & s3.ToString & "),Scheduler.Classes.DeviceClass).Name(@@))"
+        Dim FullName As String = lblFullName.Text.Trim
+        Dim DevReference As Integer = GlobalState.CurrentDevRef
+        ClipName = "(CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & FullName & Chr(34) & ")),Scheduler.Classes.DeviceClass).Name(@@))"
+        ClipDevRef = "(CType(@@.GetDeviceByRef(" & DevReference.ToString & "),Scheduler.Classes.DeviceClass).Name(@@))"
         UpdateClipboard()
     End Sub
 
@@ -658,39 +658,39 @@ Partial Public Class frmMain
     End Sub
     
     Private Sub picInterface_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picInterface.Click
-        Dim s2 As String = lblFullName.Text.Trim
-        Dim s3 As Integer = CType(GlobalState.CurrentDevRef, Integer)
-        ClipName = "(CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).Interface(@@))"
-        ClipDevRef = "(CType(@@.GetDeviceByRef(" & s3.ToString & "),Scheduler.Classes.DeviceClass).Interface(@@))"
+        Dim FullName As String = lblFullName.Text.Trim
+        Dim DevReference As Integer = GlobalState.CurrentDevRef
+        ClipName = "(CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & FullName & Chr(34) & ")),Scheduler.Classes.DeviceClass).Interface(@@))"
+        ClipDevRef = "(CType(@@.GetDeviceByRef(" & DevReference.ToString & "),Scheduler.Classes.DeviceClass).Interface(@@))"
         UpdateClipboard()
     End Sub
 
 
     Private Sub picDeviceInfoAPI_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picDeviceInfoAPI.Click
-        Dim s2 As String = lblFullName.Text.Trim
-        Dim s3 As Integer = CType(GlobalState.CurrentDevRef, Integer)
-        ClipName = "dim s as string = CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).DeviceType_Get(@@).Device_API_Description"
+        Dim FullName As String = lblFullName.Text.Trim
+        Dim DevReference As Integer = GlobalState.CurrentDevRef
+        ClipName = "dim s as string = CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & FullName & Chr(34) & ")),Scheduler.Classes.DeviceClass).DeviceType_Get(@@).Device_API_Description"
         ' The ref variant is built in two steps. The snippet declares a String s to receive the
         ' description.
         ClipDevRef = "dim s as string = CType(@@.GetDeviceByRef("
-        ClipDevRef &= s3.ToString & "),Scheduler.Classes.DeviceClass).DeviceType_Get(@@).Device_API_Description"
+        ClipDevRef &= DevReference.ToString & "),Scheduler.Classes.DeviceClass).DeviceType_Get(@@).Device_API_Description"
         UpdateClipboard()
     End Sub
     Private Sub picDeviceInfoType_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picDeviceInfoType.Click
-        Dim s2 As String = lblFullName.Text.Trim
-        Dim s3 As Integer = CType(GlobalState.CurrentDevRef, Integer)
-        ClipName = "dim s as string = CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).DeviceType_Get(@@).Device_Type_Description"
+        Dim FullName As String = lblFullName.Text.Trim
+        Dim DevReference As Integer = GlobalState.CurrentDevRef
+        ClipName = "dim s as string = CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & FullName & Chr(34) & ")),Scheduler.Classes.DeviceClass).DeviceType_Get(@@).Device_Type_Description"
         ClipDevRef = "dim s as string = CType(@@.GetDeviceByRef("
-        ClipDevRef &= s3.ToString & "),Scheduler.Classes.DeviceClass).DeviceType_Get(@@).Device_Type_Description"
+        ClipDevRef &= DevReference.ToString & "),Scheduler.Classes.DeviceClass).DeviceType_Get(@@).Device_Type_Description"
         UpdateClipboard()
 
     End Sub
     Private Sub picDeviceInfoSubType_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picDeviceInfoSubType.Click
-        Dim s2 As String = lblFullName.Text.Trim
-        Dim s3 As Integer = CType(GlobalState.CurrentDevRef, Integer)
-        ClipName = "dim s as string = CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & s2 & Chr(34) & ")),Scheduler.Classes.DeviceClass).DeviceType_Get(@@).Device_SubType_Description"
+        Dim FullName As String = lblFullName.Text.Trim
+        Dim DevReference As Integer = GlobalState.CurrentDevRef
+        ClipName = "dim s as string = CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & FullName & Chr(34) & ")),Scheduler.Classes.DeviceClass).DeviceType_Get(@@).Device_SubType_Description"
         ClipDevRef = "dim s as string = CType(@@.GetDeviceByRef("
-        ClipDevRef &= s3.ToString & "),Scheduler.Classes.DeviceClass).DeviceType_Get(@@).Device_SubType_Description"
+        ClipDevRef &= DevReference.ToString & "),Scheduler.Classes.DeviceClass).DeviceType_Get(@@).Device_SubType_Description"
         UpdateClipboard()
     End Sub
 
