@@ -438,8 +438,8 @@ Partial Public Class frmMain
             Select Case (t.Name.Trim.ToUpper)
                 Case "BYTE[]"
                     Return "Byte[]=" & BitConverter.ToString(CType(o, Byte()))
-                Case ("String").ToUpper
-                    Return ("String=" & CType(o, String).ToString)
+                Case "STRING"
+                    Return "String=" & CType(o, String)
                 Case Else
                     Return t.Name
             End Select
@@ -499,11 +499,10 @@ Partial Public Class frmMain
 
     Private Sub picAddress_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles picAddress.Click
         Dim FullName As String
-        Dim DevReference As String
+        Dim DevReference As Integer
 
         FullName = lblFullName.Text.Trim
-        ' DevReference is a String here, so the ToString below returns it unchanged.
-        DevReference = CStr(GlobalState.CurrentDevRef)
+        DevReference = GlobalState.CurrentDevRef
         ClipName = "(CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & FullName & Chr(34) & ")),Scheduler.Classes.DeviceClass).Address(@@))"
         ClipDevRef = "(CType(@@.GetDeviceByRef(" & DevReference.ToString() & "),Scheduler.Classes.DeviceClass).Address(@@))"
         UpdateClipboard()
@@ -677,9 +676,9 @@ Partial Public Class frmMain
                 Else
                     CapiString = grdCapi.Rows(RowNumber).Cells(3).Value.ToString
                     ClipDevRef = "@@.CAPIControlHandler(@@.CAPIGetSingleControl(" &
-               DevReference.ToString & ",True," & Chr(34) & CapiString.ToString & Chr(34) & ",False,False))"
+               DevReference.ToString & ",True," & Chr(34) & CapiString & Chr(34) & ",False,False))"
                     ClipName = "@@.CAPIControlHandler(@@.CAPIGetSingleControl(@@.GetDeviceRefByName(" &
-                     Chr(34) & FullName & Chr(34) & "),True," & Chr(34) & CapiString.ToString & Chr(34) & ",False,False))"
+                     Chr(34) & FullName & Chr(34) & "),True," & Chr(34) & CapiString & Chr(34) & ",False,False))"
                 End If
                 UpdateClipboard()
             Case 1  '=================================================================================== COLUMN 1 (execute)
@@ -714,10 +713,10 @@ Partial Public Class frmMain
 
     Private Sub picDeviceType_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles picDeviceType.Click
         Dim FullName As String
-        Dim DevReference As String
+        Dim DevReference As Integer
 
         FullName = lblFullName.Text.Trim
-        DevReference = CStr(GlobalState.CurrentDevRef)
+        DevReference = GlobalState.CurrentDevRef
         ClipName = "Dim s as String = CType(@@.GetDeviceByRef(@@.GetDeviceRefByName(" & Chr(34) & FullName & Chr(34) & ")),Scheduler.Classes.DeviceClass).Device_Type_String(@@)"
         ClipDevRef = "Dim s as String = CType(@@.GetDeviceByRef(" & DevReference.ToString() & "),Scheduler.Classes.DeviceClass).Device_Type_String(@@)"
         UpdateClipboard()

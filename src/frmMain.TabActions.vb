@@ -290,7 +290,7 @@ Partial Public Class frmMain
         End If
         ' The selected item text is split on "=", and the part before it is used as the
         ' ePairControlUse member name.
-        Dim ItemParts() As String = lstControlUse.SelectedItem.ToString.Split(Convert.ToChar("="))
+        Dim ItemParts() As String = lstControlUse.SelectedItem.ToString.Split("="c)
         Dim UseName As String = ItemParts(0)
         CUString = "ePairControlUse." & UseName
         Dim FullName As String = lblFullName.Text.Trim
@@ -526,20 +526,20 @@ Partial Public Class frmMain
                 ' The full name is Location2, Location and Name joined by spaces and trimmed. For
                 ' example, an empty Location2 with "Kitchen" and "Lamp" gives "Kitchen Lamp". The
                 ' clipboard snippets use the same form through lblFullName.
-                Dim devname As String = CStr(dv.Location2(Nothing) & " " & dv.Location(Nothing) & " " & dv.Name(Nothing)).Trim
+                Dim devname As String = (dv.Location2(Nothing) & " " & dv.Location(Nothing) & " " & dv.Name(Nothing)).Trim
                 If IsNothing(GlobalState.colDevices.Keys) Then Log("For some reason, colDevices.Keys is nothing")
                 ' Only the first device seen with a given ref is kept. Later ones with the same
                 ' ref are logged and dropped, but their names still go through the duplicate-name
                 ' check below.
                 If Not GlobalState.colDevices.Keys.Contains(dv.Ref(Nothing)) Then
-                    CurrentDevice(0) = CStr(dv.Location(Nothing))
-                    CurrentDevice(1) = CStr(dv.Location2(Nothing))
-                    CurrentDevice(2) = CStr(dv.Name(Nothing))
-                    CurrentDevice(3) = CStr(dv.Ref(Nothing).ToString)
-                    CurrentDevice(4) = CStr(dv.Address(Nothing))
-                    CurrentDevice(5) = CStr(dv.Code(Nothing))
+                    CurrentDevice(0) = dv.Location(Nothing)
+                    CurrentDevice(1) = dv.Location2(Nothing)
+                    CurrentDevice(2) = dv.Name(Nothing)
+                    CurrentDevice(3) = dv.Ref(Nothing).ToString
+                    CurrentDevice(4) = dv.Address(Nothing)
+                    CurrentDevice(5) = dv.Code(Nothing)
                     CurrentDevice(6) = dv.Interface(Nothing)
-                    CurrentDevice(7) = CStr(dv.Device_Type_String(Nothing))
+                    CurrentDevice(7) = dv.Device_Type_String(Nothing)
                     CurrentDevice(8) = CStr(dv.Ref(Nothing))
                     GlobalState.colDevices.Add(dv.Ref(Nothing), CurrentDevice)
                 Else
