@@ -14,9 +14,6 @@ Public Class frmConnect
     End Sub
 
     Private Sub btnConnect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConnect.Click
-        Dim X As String
-
-        Dim keyName As String
         Dim ary(4) As String
         Dim en As Scheduler.Classes.clsDeviceEnumeration
         Dim dv As Scheduler.Classes.DeviceClass
@@ -46,16 +43,13 @@ Public Class frmConnect
         GlobalState.MainWindow.Log("HS version: " & hs.Version())
         GlobalState.HsConnected = True
 
-        lblConnected.Text = ""
-
         lblConnected.Text = "Retrieving HS3 Devices"
         GlobalState.MainWindow.Log("Retrieving HS3 Devices")
         GlobalState.colDevices.Clear()
 
         Try
 
-            X = "Getting Enumerator"
-            GlobalState.MainWindow.Log(X)
+            GlobalState.MainWindow.Log("Getting Enumerator")
             en = hs.GetDeviceEnumerator
 
             If IsNothing(en) Then
@@ -65,12 +59,10 @@ Public Class frmConnect
                 End
             End If
 
-            X = "GetDeviceEnumerator Successful"
-            GlobalState.MainWindow.Log(X)
+            GlobalState.MainWindow.Log("GetDeviceEnumerator Successful")
 
             Do
-                X = "Going to do EN.GetNext"
-                GlobalState.MainWindow.Log(X)
+                GlobalState.MainWindow.Log("Going to do EN.GetNext")
 
                 dv = en.GetNext
                 If IsNothing(dv) Then
@@ -81,8 +73,7 @@ Public Class frmConnect
                     Continue Do
                 End If
 
-                X = "Good EN.GetNext"
-                GlobalState.MainWindow.Log(X)
+                GlobalState.MainWindow.Log("Good EN.GetNext")
                 lblConnected.Text = dv.Name(Nothing)
                 lblConnected.Refresh()
 
@@ -91,16 +82,14 @@ Public Class frmConnect
                 ' last device.
                 ReDim ary(7)
 
-                X = "Ready to build full Device Name"
-                GlobalState.MainWindow.Log(X)
+                GlobalState.MainWindow.Log("Ready to build full Device Name")
 
                 GlobalState.MainWindow.Log("Processing Device with Address:" & dv.Address(Nothing))
                 ' Example: "Upstairs", "Bedroom", "Lamp" gives "Upstairs Bedroom Lamp"; Trim only
                 ' strips outer spaces, so an empty Location leaves "Upstairs  Lamp" with two
                 ' spaces.
                 dvName = (dv.Location2(Nothing) & " " & dv.Location(Nothing) & " " & dv.Name(Nothing)).Trim
-                X = "Full Device Name:" & dvName
-                GlobalState.MainWindow.Log(X)
+                GlobalState.MainWindow.Log("Full Device Name:" & dvName)
 
                 If IsNothing(GlobalState.colDevices.Keys) Then
                     GlobalState.MainWindow.Log("For some reason, colDevices.Keys is nothing")
@@ -134,7 +123,7 @@ Public Class frmConnect
             hs.WriteLog("galteRel", "Exception retrieving Devices: " & ex.Message)
             MsgBox("Error retrieving Devices from HS3: " & ex.Message, MsgBoxStyle.OkOnly, "galteRel")
             End
-        End Try       ' close the Try/Catch/End Try block
+        End Try
 
 
         lblConnected.Text = ""
@@ -181,11 +170,9 @@ Public Class frmConnect
         GlobalState.MainWindow.cboEvents.Refresh()
 
         ' An unset key returns the "" default and leaves the label blank.
-        keyName = hs.GetINISetting("Settings", "gLocLabel2", "", "")
-        GlobalState.MainWindow.lblLocation2.Text = keyName
+        GlobalState.MainWindow.lblLocation2.Text = hs.GetINISetting("Settings", "gLocLabel2", "", "")
 
-        keyName = hs.GetINISetting("Settings", "gLocLabel", "", "")
-        GlobalState.MainWindow.lblLocation.Text = keyName
+        GlobalState.MainWindow.lblLocation.Text = hs.GetINISetting("Settings", "gLocLabel", "", "")
 
         Me.Close()
 

@@ -22,9 +22,6 @@ Partial Public Class frmMain
         Dim PE As HomeSeerAPI.PlugExtraData.clsPlugExtraData
         Dim VarObjects() As Object
         Dim VarStrings() As String
-        Dim D As DateTime
-        Dim E As DateTime
-        Dim T As Integer
         Dim ReturnedRow(3) As String
         Dim RowNumber As Integer
         Dim cvalue As Double
@@ -38,8 +35,6 @@ Partial Public Class frmMain
         Dim pUse As HomeSeerAPI.ePairControlUse
         Dim clUse As HomeSeerAPI.CAPI.CAPIControl
         Dim pUses() As Integer
-        Dim pUsePair As Integer
-        Dim cTypeFirst As String ' the first controlType found
         Dim PairUse As Integer
         Dim ImageObject As Bitmap
         Dim ImageClient As System.Net.WebClient = New System.Net.WebClient()
@@ -151,15 +146,12 @@ Partial Public Class frmMain
         lblCode.Text = DeviceStatus
         lblTopCode.Text = DeviceStatus
 
-        DeviceStatus = DC.Location2(hs)
-        LabelLocation2.Text = DeviceStatus
+        LabelLocation2.Text = DC.Location2(hs)
 
-        DeviceStatus = DC.Location(hs)
-        LabelLocation.Text = DeviceStatus
+        LabelLocation.Text = DC.Location(hs)
 
 
-        DeviceStatus = DC.Name(hs)
-        LabelName.Text = DeviceStatus
+        LabelName.Text = DC.Name(hs)
 
 
         DeviceStatus = hs.DeviceString(DevReference)
@@ -179,9 +171,6 @@ Partial Public Class frmMain
         ' ============================================================== 
         ' DEVICE TIME
         ' ============================================================== 
-        D = hs.DeviceDateTime(DevReference)
-        E = hs.DeviceLastChangeRef(DevReference)
-        T = hs.DeviceTime(DevReference)
         lblDeviceTime.Text = hs.DeviceTime(DevReference).ToString & " minutes"
         lblDeviceDateTime.Text = hs.DeviceDateTime(DevReference).ToString
         lblDeviceLastChange.Text = hs.DeviceLastChangeRef(DevReference).ToString
@@ -256,8 +245,6 @@ Partial Public Class frmMain
         ' CAPI CONTROL Uses
         ' ============================================================== 
         pUses = CType([Enum].GetValues(GetType(HomeSeerAPI.ePairControlUse)), Integer())
-        pUsePair = pUses(2)
-        cTypeFirst = CType(pUsePair, HomeSeerAPI.ePairControlUse).ToString
         lstControlUse.Items.Clear()
         For Each PairUse In pUses
             If PairUse > 0 Then
@@ -266,13 +253,9 @@ Partial Public Class frmMain
                 clUse = hs.CAPIGetSingleControlByUse(DevReference, pUse)
                 If clUse IsNot Nothing Then
                     lstControlUse.Items.Add(DeviceStatus & "=" & clUse.Label)
-                    'hold the first control type for testing
-                    cTypeFirst = CType(pUsePair, HomeSeerAPI.ePairControlUse).ToString
-                    clUse = hs.CAPIGetSingleControl(DevReference, True, clUse.Label, False, False)
                 End If
             End If
         Next
-        clUse = hs.CAPIGetSingleControlByUse(DevReference, ePairControlUse._On)
         ' ============================================================== 
         ' DEVICE RELATIONSHIP
         ' ============================================================== 
@@ -314,8 +297,6 @@ Partial Public Class frmMain
                     grdRelationships.Rows.Add(ReturnedRow)
                     grdRelationships.Rows(grdRelationships.Rows.Count - 1).Cells(2).ToolTipText = dc1.Location2(Nothing) & " " & dc1.Location(Nothing) & " " & dc1.Name(Nothing)
 
-                    'BEGIN ADD associated
-
                     AssociatedDevices = CType(hs.GetDeviceByRef(DevParentRef), Scheduler.Classes.DeviceClass).AssociatedDevices(Nothing)
 
                     Log("Number of Children: " & AssociatedDevices.Count.ToString)
@@ -344,7 +325,6 @@ Partial Public Class frmMain
                             Log("     Associated Device DevRef= " & drev.ToString)
                         End If
                     Next
-                    'END ADD associated
 
                     For Each dataGridViewRow As DataGridViewRow In grdRelationships.Rows
                         ' Selects the row for the displayed device and scrolls so one row above it
@@ -638,7 +618,6 @@ Partial Public Class frmMain
         Dim FullName As String
         Dim DevReference, RowNumber, colIndex As Integer
         Dim CapiString As String
-        Dim resp As CAPI.CAPIControlResponse = Nothing
         Dim isRange As Boolean = False
 
         colIndex = e.ColumnIndex
@@ -687,9 +666,9 @@ Partial Public Class frmMain
                     ' receives the value from GetRange.
                     Dim r As Double = GetRange(cc)
                     cc.ControlValue = r
-                    resp = hs.CAPIControlHandler(cc)
+                    hs.CAPIControlHandler(cc)
                 Else
-                    resp = hs.CAPIControlHandler(cc)
+                    hs.CAPIControlHandler(cc)
                 End If
                 tabctrlDeviceInfo.Hide()
                 ' Blocks the UI thread for 2000 ms while the tabs are hidden, giving the device

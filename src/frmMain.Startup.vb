@@ -330,14 +330,13 @@ Partial Public Class frmMain
     Private Function LoadDevicesTable() As DataTable
         'loads the collection of devices from the dev collection into a datable
         'which is returned to the calling function
-        Dim Col As DataColumn
         Dim dt As DataTable
         dt = New DataTable("Devices")
 
         dt.Columns.Add("Location2", GetType(String))
         dt.Columns.Add("Location1", GetType(String))
 
-        Col = dt.Columns.Add("Name", GetType(String))
+        dt.Columns.Add("Name", GetType(String))
 
         dt.Columns.Add("DevRef", GetType(String))
         dt.Columns.Add("Address", GetType(String))
@@ -372,9 +371,6 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub LoadDropDowns()
         'Populate location and type drop downs
-        Dim Loc2 As New List(Of String)
-        Dim Loc1 As New List(Of String)
-        Dim DType As New List(Of String)
         cboLocation1.Items.Clear()
         cboLocation2.Items.Clear()
         cboDevType.Items.Clear()

@@ -16,7 +16,6 @@ Partial Public Class frmMain
     'This code will display the input Value Range form.
     'It also populates it based on the Minimum and Maximim values from ControlUse.datacontrolitem
     Private Function GetRange(cc As HomeSeerAPI.CAPI.CAPIControl) As Double
-        Dim r As Rectangle
         Dim min, max As Double
 
         SelectValueform.cboValues.Items.Clear()
@@ -30,8 +29,6 @@ Partial Public Class frmMain
             SelectValueform.cboValues.Items.Add(Format(x, "0.0"))
         Next
         SelectValueform.cboValues.SelectedIndex = 0
-        ' Find location of the cell clicked
-        r = grdCapi.GetCellDisplayRectangle(2, 0, False)
         SelectValueform.ShowDialog(Me)
         ' The chosen "0.0"-formatted text is converted back to Double, so the returned value has
         ' whatever step offset RangeStart had.
@@ -464,7 +461,6 @@ Partial Public Class frmMain
         Dim dv As Scheduler.Classes.DeviceClass
         Dim de As Scheduler.Classes.clsDeviceEnumeration
         Dim CurrentDevice(4) As String
-        Dim f As String
 
         Dim sl As New System.Collections.Generic.SortedList(Of String, String)
         Log("Attempting to connect to: " & txtIpAddr.Text.Trim)
@@ -486,7 +482,6 @@ Partial Public Class frmMain
         Log("HS3 connection successful")
         Log("HS version: " & hs.Version())
         GlobalState.HsConnected = True
-        lblConnected.Text = ""
         lblConnected.Text = "Retrieving HS3 Devices"
         Log("Retrieving HS3 Devices")
 
@@ -496,8 +491,7 @@ Partial Public Class frmMain
         GlobalState.AllFullNames.Clear()
         GlobalState.DuplicateNames.Clear()
         Try
-            f = "Getting Enumerator"
-            Log(f)
+            Log("Getting Enumerator")
             de = CType(hs.GetDeviceEnumerator, Scheduler.Classes.clsDeviceEnumeration)
             If IsNothing(de) Then
                 Log("hs.GetDeviceEnumberator failed, terminating")
@@ -505,8 +499,7 @@ Partial Public Class frmMain
                 MsgBox("Could not obtain Device Enumerator", MsgBoxStyle.OkOnly, "galteRel")
                 End
             End If
-            f = "GetDeviceEnumerator Successful"
-            Log(f)
+            Log("GetDeviceEnumerator Successful")
             Do
                 dv = de.GetNext
                 If IsNothing(dv) Then
@@ -595,11 +588,9 @@ Partial Public Class frmMain
         End If
         ' The location captions come from the server's INI settings, with an empty string when
         ' they are not set.
-        f = hs.GetINISetting("Settings", "gLocLabel2", "", "")
-        lblLocation2.Text = f
+        lblLocation2.Text = hs.GetINISetting("Settings", "gLocLabel2", "", "")
 
-        f = hs.GetINISetting("Settings", "gLocLabel", "", "")
-        lblLocation.Text = f
+        lblLocation.Text = hs.GetINISetting("Settings", "gLocLabel", "", "")
 
     End Sub
 
@@ -713,7 +704,6 @@ Partial Public Class frmMain
         Dim sstr As String = hs.DeviceString(devref)
         Dim devname As String = grdDevices.Rows(e.RowIndex).Cells(0).Value & " " & grdDevices.Rows(e.RowIndex).Cells(1).Value _
                 & " " & grdDevices.Rows(e.RowIndex).Cells(2).Value
-        sb.Clear()
         sb.Append("{\rtf1\ansi\deff0")
         ' Colour 1 is black for labels and colour 2 is a blue (30,144,255) for values. Font 0 is a
         ' proportional font and font 1 is Courier New.
