@@ -1,13 +1,10 @@
 Imports HomeSeerAPI
-Imports System.Data.OleDb
 Imports HSCF.Communication.Scs.Communication.EndPoints.Tcp
 Imports HSCF.Communication.ScsServices.Client
 Imports HSCF.Communication.ScsServices.Service
-Imports System.IO.Ports
 Imports System.Reflection
 Imports System.Text
 Imports Scheduler
-Imports System.Data.SqlClient
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
@@ -437,7 +434,7 @@ Partial Public Class frmMain
         My.Settings.Save()
         ScrollToCurrentDevice()
         ' Sorting is done by the DataView, not the grid, so no sort arrow is shown on the header.
-        Me.grdDevices.Columns(e.ColumnIndex).HeaderCell.SortGlyphDirection = System.Windows.Forms.SortOrder.None
+        Me.grdDevices.Columns(e.ColumnIndex).HeaderCell.SortGlyphDirection = SortOrder.None
     End Sub
     
     
