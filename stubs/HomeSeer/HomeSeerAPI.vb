@@ -10,12 +10,10 @@ Namespace HomeSeerAPI
         Sub WriteLog(mType As String, message As String)
         Function GetDeviceEnumerator() As Scheduler.Classes.clsDeviceEnumeration
         Function GetDeviceByRef(dvRef As Integer) As Scheduler.Classes.DeviceClass
-        Function GetDeviceRefByName(fullName As String) As Integer
         Function GetDeviceParentRefByRef(dvRef As Integer) As Integer
         Function DeviceValue(dvRef As Integer) As Integer
         Function DeviceValueEx(dvRef As Integer) As Double
         Function DeviceString(dvRef As Integer) As String
-        Function DeviceStringByName(fullName As String) As String
         Function DeviceDateTime(dvRef As Integer) As Date
         Function DeviceLastChangeRef(dvRef As Integer) As Date
         Function DeviceTime(dvRef As Integer) As Integer

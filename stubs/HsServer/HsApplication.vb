@@ -110,10 +110,6 @@ Public Class HsApplication
         Return Devices.FirstOrDefault(Function(d) d.Info.DevRef = dvRef)
     End Function
 
-    Private Function FindByName(fullName As String) As HouseDevice
-        Return Devices.FirstOrDefault(Function(d) (d.Info.DevLocation2 & " " & d.Info.DevLocation & " " & d.Info.DevName).Trim = fullName.Trim)
-    End Function
-
     Private Shared Function InRange(r As XElement, value As Double) As Boolean
         Return value >= CDbl(r.@start) AndAlso value <= CDbl(r.@end)
     End Function
@@ -140,11 +136,6 @@ Public Class HsApplication
         Return Find(dvRef)?.Info
     End Function
 
-    Public Function GetDeviceRefByName(fullName As String) As Integer Implements IHSApplication.GetDeviceRefByName
-        Dim d As HouseDevice = FindByName(fullName)
-        Return If(d Is Nothing, -1, d.Info.DevRef)
-    End Function
-
     Public Function GetDeviceParentRefByRef(dvRef As Integer) As Integer Implements IHSApplication.GetDeviceParentRefByRef
         Dim root As HouseDevice = Devices.FirstOrDefault(Function(d) d.Info.DevRelationship = Enums.eRelationship.Parent_Root AndAlso d.Info.DevAssociated.Contains(dvRef))
         Return If(root Is Nothing, 0, root.Info.DevRef)
@@ -160,10 +151,6 @@ Public Class HsApplication
 
     Public Function DeviceString(dvRef As Integer) As String Implements IHSApplication.DeviceString
         Return Find(dvRef).Text
-    End Function
-
-    Public Function DeviceStringByName(fullName As String) As String Implements IHSApplication.DeviceStringByName
-        Return FindByName(fullName).Text
     End Function
 
     Public Function DeviceDateTime(dvRef As Integer) As Date Implements IHSApplication.DeviceDateTime
