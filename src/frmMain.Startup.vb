@@ -589,6 +589,9 @@ Partial Public Class frmMain
         My.Settings.FormHeight = Me.Height
         My.Settings.FormWidth = Me.Width
         My.Settings.Save()
+        For Each ownedForm As Form In Me.OwnedForms
+            ownedForm.Dispose()
+        Next
 
         ' An Application.Exit call ends the process right away, skipping the log entry and
         ' CloseHsConnection. Window size has already been saved above.

@@ -238,21 +238,30 @@ Public Class JobTests
         Dim app As New ProcessStartInfo("mono", """" & Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "galteRel.exe") & """") With {
             .UseShellExecute = False, .RedirectStandardOutput = True}
         app.EnvironmentVariables("HOME") = home
-        Using running As Process = Process.Start(app)
-            Dim output As New Text.StringBuilder()
-            Do
-                Dim line As String = running.StandardOutput.ReadLine()
-                output.AppendLine(line)
-                If line Is Nothing OrElse line.EndsWith("galteRel Startup Complete") Then Exit Do
-            Loop
-            Assert.False(running.HasExited)
-            CloseWindow()
-            Assert.True(running.WaitForExit(20000))
-            Assert.Equal(0, running.ExitCode)
-            output.Append(running.StandardOutput.ReadToEnd())
-            Assert.Contains("galteRel Shutting Down", output.ToString())
-            Assert.Contains("Disconnecting from HS3", output.ToString())
-        End Using
+        ' The later starts show the Debug box, which Mono keeps as a form owned by the main window. The
+        ' order of finalizers at exit varies, so a close after the box is tried three times.
+        For Each debug As Boolean In {False, True, True, True}
+            If debug Then
+                Dim settingsFile As String = Directory.GetFiles(home, "user.config", SearchOption.AllDirectories).Single()
+                File.WriteAllText(settingsFile, Text.RegularExpressions.Regex.Replace(File.ReadAllText(settingsFile), "(""Debug""[^<]*<value>)False", "$1True"))
+            End If
+            Using running As Process = Process.Start(app)
+                Dim output As New Text.StringBuilder()
+                Do
+                    Dim line As String = running.StandardOutput.ReadLine()
+                    output.AppendLine(line)
+                    If line Is Nothing OrElse line.EndsWith("galteRel Startup Complete") Then Exit Do
+                    If line.EndsWith("Displaying Debug File Location Dialog") Then Process.Start("xdotool", "search --sync --onlyvisible --name ^galteRel$ windowfocus --sync key Return").WaitForExit()
+                Loop
+                Assert.False(running.HasExited)
+                CloseWindow()
+                Assert.True(running.WaitForExit(20000))
+                Assert.Equal(0, running.ExitCode)
+                output.Append(running.StandardOutput.ReadToEnd())
+                Assert.Contains("galteRel Shutting Down", output.ToString())
+                Assert.Contains("Disconnecting from HS3", output.ToString())
+            End Using
+        Next
         Dim saved As String = File.ReadAllText(Directory.GetFiles(home, "user.config", SearchOption.AllDirectories).Single())
         Assert.Matches("name=""FormWidth""[^<]*<value>[1-9]", saved)
     End Sub

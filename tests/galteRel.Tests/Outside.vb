@@ -35,9 +35,9 @@ Friend Module WindowManager
     Private Function XCloseDisplay(display As IntPtr) As Integer
     End Function
 
-    ''' <summary>Asks the one window titled galteRel to close, as a click on its close box does.</summary>
+    ''' <summary>Asks the main window, titled galteRel and its version, to close, as a click on its close box does.</summary>
     Friend Sub CloseWindow()
-        Dim search As New ProcessStartInfo("xdotool", "search --name ^galteRel") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        Dim search As New ProcessStartInfo("xdotool", "search --name ""^galteRel """) With {.UseShellExecute = False, .RedirectStandardOutput = True}
         Dim window As IntPtr
         Using xdotool As Process = Process.Start(search)
             window = New IntPtr(Long.Parse(xdotool.StandardOutput.ReadLine()))
