@@ -1897,7 +1897,7 @@ Partial Class frmMain
         Me.lvMisc.Location = New System.Drawing.Point(100, 93)
         Me.lvMisc.MultiSelect = False
         Me.lvMisc.Name = "lvMisc"
-        Me.lvMisc.Size = New System.Drawing.Size(500, 508)
+        Me.lvMisc.Size = New System.Drawing.Size(500, 550)
         Me.lvMisc.TabIndex = 85
         Me.lvMisc.UseCompatibleStateImageBehavior = False
         Me.lvMisc.View = System.Windows.Forms.View.List

@@ -63,6 +63,13 @@ Public Class RuleTests
             Click(f.picMisc)
             Assert.StartsWith("If CType(hs.GetDeviceByRef(101),Scheduler.Classes.DeviceClass).MISC_Check(hs,HomeSeerAPI.Enums.dvMisc." & flags(row) & ") Then", ClipboardText())
         Next
+        ' The last row, picked where it is drawn, is Can Dim in a row of its own.
+        OnUi(Sub()
+                 Dim canDim As Rectangle = f.lvMisc.Items(14).Bounds
+                 f.lvMisc.GetItemAt(canDim.X + 1, canDim.Y + 1).Selected = True
+             End Sub)
+        Click(f.picMisc)
+        Assert.StartsWith("If CType(hs.GetDeviceByRef(101),Scheduler.Classes.DeviceClass).Can_Dim(hs) Then", ClipboardText())
         Assert.Equal(Color.Red, FromUi(Function() f.lvMisc.Items(10).ForeColor))
     End Sub
 
